@@ -7,6 +7,7 @@ Module GlobalVariablesFunctions
     Public ocReservedWords As ItemDictionary
     'contants to parse
     Public gcHTML_SPACE As Object = "&nbsp;"
+    Public gcCRLF As Object = vbCrLf
     Public gcEXEC_SP_DBOPTION As Object = " exec sp_dboption "
     Public gcIF_EXISTS As Object = "if exists (select * from dbo.sysobjects"
     Public gcID_NOT_EXISTS As Object = "if not exists (select * from dbo.sysusers"

@@ -509,7 +509,8 @@ Public Class Table
                     End If
                     'Get name of the field to check from the value to be checked 
                     'e.g which field it is.
-                    loConstraint.CheckObject.Field = GetStringBetweenDelimiters(loConstraint.CheckObject.Value, "[", "]", -1)
+                    ' In parentheses the value goes as a copy, so the ByRef call can't cut it.
+                    loConstraint.CheckObject.Field = GetStringBetweenDelimiters((loConstraint.CheckObject.Value), "[", "]", -1)
 
                 ' Value and column are read later at the FOR token.
                 Case gcDEFAULT

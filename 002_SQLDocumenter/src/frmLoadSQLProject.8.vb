@@ -238,7 +238,7 @@ Private Function GenerateHTMLContentFromIndex(ByVal sTabla As String, ByRef oCon
         Html = Html & "</TR>" & vbCrLf
         Html = Html & "<TR>" & vbCrLf
         Html = Html & "<TD VALIGN=TOP  WIDTH=22% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Datatype</FONT></B></TD>" & vbCrLf
-        Html = Html & "<TD VALIGN = TOP><FONT Class='RowValues'>" & oType.i & "</FONT></TD>" & vbCrLf
+        Html = Html & "<TD VALIGN = TOP><FONT Class='RowValues'>" & oType.Type & "</FONT></TD>" & vbCrLf
         Html = Html & "</TR>" & vbCrLf
         Html = Html & "<TR>" & vbCrLf
         Html = Html & "<TD VALIGN=TOP  WIDTH=22% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Nullable</FONT></B></TD>" & vbCrLf
