@@ -1,10 +1,18 @@
 ''' <summary>
-''' Reaches the Private steps and fields of SQLDocumenter's main form by reflection, as the issue
-''' allows where the form keeps its steps Private.
+''' Reaches the Private steps and fields of the forms by reflection, as the issues allow where a
+''' form keeps its steps Private, and puts a shipped settings file where Settings reads it.
 ''' </summary>
 Module FormSteps
 
     Private Const mcFLAGS As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    ''' <summary>
+    ''' Settings reads &lt;ProductName&gt;.xml beside the program. Under the test host, with no
+    ''' entry assembly, that is the host's folder and the name of the part that asks.
+    ''' </summary>
+    Public Function SettingsFile(ByVal sPart As String) As String
+        Return Path.Combine(Application.StartupPath, sPart & ".xml")
+    End Function
 
     Public Function CallStep(ByVal oForm As Object, ByVal sName As String, ByVal ParamArray aArguments() As Object) As Object
         Return oForm.GetType().GetMethod(sName, mcFLAGS).Invoke(oForm, aArguments)
@@ -17,5 +25,28 @@ Module FormSteps
     Public Sub SetField(ByVal oForm As Object, ByVal sName As String, ByVal oValue As Object)
         oForm.GetType().GetField(sName, mcFLAGS).SetValue(oForm, oValue)
     End Sub
+
+    Public Function DataFile(ByVal sName As String) As String
+        Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, sName)
+    End Function
+
+    Public Sub InstallSettings(ByVal sPart As String)
+        File.Copy(DataFile(sPart & ".xml"), SettingsFile(sPart), True)
+    End Sub
+
+    ''' <summary>
+    ''' Starts SQLDocumenter's main form as its Load does, then reads a script line by line
+    ''' through the form's own parser, as Get Files does after its file dialog.
+    ''' </summary>
+    Public Function LoadScript(ByVal sScript As String) As SQLDocumenter.frmLoadSQLProject
+        Dim oForm As New SQLDocumenter.frmLoadSQLProject
+        InstallSettings("SQLDocumenter")
+        CallStep(oForm, "frmLoadProjectFiles_Load", Nothing, EventArgs.Empty)
+        SetField(oForm, "ocListTables", New ArrayList)
+        For Each sLine As String In File.ReadAllLines(DataFile(sScript))
+            CallStep(oForm, "ParseSQLLine", sLine)
+        Next
+        Return oForm
+    End Function
 
 End Module

@@ -11,7 +11,7 @@ Public Class ChooseDirectory
 	Inherits FolderNameEditor
 
 	Private sDescription As String
-	Private oFolderBrowser As New System.Windows.Forms.Design.FolderNameEditor.FolderBrowser
+	Private oFolderBrowser As New FolderBrowserDialog
 	Private oFrmOwner As Form
 
 	Public Sub New()
@@ -30,15 +30,14 @@ Public Class ChooseDirectory
 
 	Public ReadOnly Property DirectoryPath() As String
 		Get
-			Return Me.oFolderBrowser.DirectoryPath
+			Return Me.oFolderBrowser.SelectedPath
 		End Get
 	End Property
 
-	Protected Overrides Sub InitializeDialog(ByVal folderBrowser As System.Windows.Forms.Design.FolderNameEditor.FolderBrowser)
+	Private Overloads Sub InitializeDialog(ByVal folderBrowser As FolderBrowserDialog)
 
 		Me.oFolderBrowser.Description = sDescription
-		Me.oFolderBrowser.StartLocation = System.Windows.Forms.Design.FolderNameEditor.FolderBrowserFolder.MyComputer
-		Me.oFolderBrowser.Style = System.Windows.Forms.Design.FolderNameEditor.FolderBrowserStyles.RestrictToDomain
+		Me.oFolderBrowser.RootFolder = Environment.SpecialFolder.MyComputer
 
 	End Sub
 

@@ -356,9 +356,8 @@ Public Class Field
 							oKeyObject.Clustered = True
 						End If
 						If sFieldValues(iAt) = GlobalVariablesFunctions.gcFILLFACTOR Then
-							' This throws InvalidCastException when the term after FILLFACTOR is
-							' not a number.
-							oKeyObject.FillFactor = CType(sFieldValues(iAt + 1), Integer)
+							' Skips the "=" term: "FILLFACTOR|=|90" gives 90.
+							oKeyObject.FillFactor = CType(sFieldValues(iAt + 2), Integer)
 						End If
 						If sFieldValues(iAt) = GlobalVariablesFunctions.gcON Then
 							oKeyObject.FileGroup = sFieldValues(iAt + 1)

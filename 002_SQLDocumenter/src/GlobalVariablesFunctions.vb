@@ -186,11 +186,10 @@ Module GlobalVariablesFunctions
         End If
     End Function 'GetNameAndExtension
     ''' <summary>
-    ''' With no "\" the whole input is returned.
+    ''' Cuts at the last "\" or "/"; with neither, the whole input is returned.
     ''' </summary>
     Public Function GetFileWithoutPath(ByVal sFile As String) As String
-        Dim sStringParts() As String = sFile.Split(CType( _
-                    "\", Char))
+        Dim sStringParts() As String = sFile.Split(New Char() {"\"c, "/"c})
         Return sStringParts(sStringParts.Length - 1)
     End Function 'GetFileWithoutPath
     '<MethodDocumentation(Propose:=>Returns the string inside the delimeters sBeginDelimiter and

@@ -67,8 +67,8 @@ Public Class RuleAndDefault
 
 
 	''' <summary>
-	''' Name is the text before the first gcAS, matched regardless of case, and Expresion is the
-	''' text after it, both without square brackets. gcAS must occur in the text. The caller's
+	''' Name is the text before the first gcAS, matched regardless of case, without its owner, as
+	''' FillFromBindString names it, and Expresion is the text after it, both without square brackets. gcAS must occur in the text. The caller's
 	''' string is replaced by its cleaned form.
 	''' </summary>
 	Public Sub FillFromCreateString(ByRef sProcessString As String)
@@ -80,7 +80,7 @@ Public Class RuleAndDefault
 		Dim iPoss As Integer
 
 		iPoss = localsProcessString.IndexOf(gcAS)
-		sName = sProcessString.Substring(0, iPoss).Trim.Replace("[", "").Replace("]", "")
+		sName = FindOwnerTable(sProcessString.Substring(0, iPoss)).sTable
 		sExpresion = sProcessString.Substring(iPoss + gcAS.length).Trim.Replace("[", "").Replace("]", "")
 	End Sub
 

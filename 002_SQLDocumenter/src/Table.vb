@@ -588,7 +588,7 @@ Public Class Table
                         End If
 
                         If laConstraints(liIndex) = gcFILLFACTOR Then
-                            loConstraint.KeyObject.FillFactor = CType(laConstraints(liIndex + 1), Integer)
+                            loConstraint.KeyObject.FillFactor = CType(laConstraints(liIndex + 2), Integer)
                         End If
 
                         ' The column group comes before ON and the filegroup after it.

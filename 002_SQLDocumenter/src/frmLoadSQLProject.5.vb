@@ -457,11 +457,11 @@ Partial Public Class frmLoadSQLProject
         sBuffer = sBuffer & "</head>" & vbNewLine
 
         sBuffer = sBuffer & "<frameset framespacing='0' border='0' frameborder='0' rows='100,*'>" & vbNewLine
-        sBuffer = sBuffer & "  <frame name='Arriba' scrolling='no' noresize target='Index' src='" & sSQLFile & "_files/Menu.htm'>" & vbNewLine
+        sBuffer = sBuffer & "  <frame name='Arriba' scrolling='no' noresize target='Index' src='" & sSQLFile & "_Files/Menu.htm'>" & vbNewLine
 
         sBuffer = sBuffer & "  <frameset cols='200,*'>" & vbNewLine
-        sBuffer = sBuffer & "    <frame name='index' scrolling='auto' target='contents' src='" & sSQLFile & "_files/" & gcTABLES_INDEX & ".htm" & "'>" & vbNewLine
-        sBuffer = sBuffer & "    <frame name='contents' scrolling='auto' src='" & sSQLFile & "_files/" & gcTABLES_CONTENT & ".htm" & "'>" & vbNewLine
+        sBuffer = sBuffer & "    <frame name='index' scrolling='auto' target='contents' src='" & sSQLFile & "_Files/" & gcTABLES_INDEX & ".htm" & "'>" & vbNewLine
+        sBuffer = sBuffer & "    <frame name='contents' scrolling='auto' src='" & sSQLFile & "_Files/" & gcTABLES_CONTENT & ".htm" & "'>" & vbNewLine
         sBuffer = sBuffer & "  </frameset>" & vbNewLine
         sBuffer = sBuffer & "  <noframes>" & vbNewLine
         sBuffer = sBuffer & "    <body>" & vbNewLine
