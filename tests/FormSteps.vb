@@ -50,3 +50,16 @@ Module FormSteps
     End Function
 
 End Module
+
+''' <summary>
+''' Test classes that install a settings file inherit this, so the file goes when each test ends.
+''' </summary>
+Public MustInherit Class InstalledSettings
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        File.Delete(SettingsFile("SQLDocumenter"))
+        File.Delete(SettingsFile("Documenter"))
+    End Sub
+
+End Class

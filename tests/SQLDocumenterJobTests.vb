@@ -1,11 +1,7 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class SQLDocumenterJobTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        File.Delete(SettingsFile("SQLDocumenter"))
-    End Sub
+    Inherits InstalledSettings
 
     <Fact>
     Public Sub StartLoadsTheReservedWordsFromTheSettingsFile()

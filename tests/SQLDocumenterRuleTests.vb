@@ -1,5 +1,3 @@
-Imports SQLDocumenter
-
 Public Class SQLDocumenterRuleTests
 
     Public Sub New()
@@ -41,14 +39,14 @@ Public Class SQLDocumenterRuleTests
             "CONSTRAINT [UQ_Customer] UNIQUE NONCLUSTERED ( [CustomerId] ) WITH FILLFACTOR = 90 ON [PRIMARY] , CONSTRAINT [FK_Orders_Customers] FOREIGN KEY ( [CustomerId] ) REFERENCES [dbo].[Customers] ( [CustomerId] ) ON DELETE CASCADE")
         oTable.FillConstraint("[Orders] DROP CONSTRAINT [PK_Orders] ADD ")
 
-        Dim oKey As Constraint = oTable.Constraints("PK_Orders")
+        Dim oKey As SQLDocumenter.Constraint = oTable.Constraints("PK_Orders")
         Assert.True(oKey.KeyDefined)
         Assert.Equal("PRIMARY", oKey.KeyObject.IndexType)
         Assert.True(oKey.KeyObject.Clustered)
         Assert.Equal({"[OrderId]"}, oKey.KeyObject.Fields.Cast(Of String))
         Assert.Equal("[PRIMARY]", oKey.KeyObject.FileGroup)
         Assert.Equal(90, oTable.Constraints("UQ_Customer").KeyObject.FillFactor)
-        Dim oForeignKey As Constraint = oTable.Constraints("FK_Orders_Customers")
+        Dim oForeignKey As SQLDocumenter.Constraint = oTable.Constraints("FK_Orders_Customers")
         Assert.True(oForeignKey.ForeignKey)
         Assert.Equal({"[CustomerId]"}, oForeignKey.ForeignKeyObject.Fields.Cast(Of String))
         Assert.Equal("[dbo].[Customers]", oForeignKey.ForeignKeyObject.ParentTable)
@@ -76,7 +74,7 @@ Public Class SQLDocumenterRuleTests
 
     <Fact>
     Public Sub ViewFieldsKeepTheirTablesAndAliases()
-        Dim oView As New View
+        Dim oView As New SQLDocumenter.View
         oView.FillFromString("dbo.vOrders" & vbCrLf & "AS" & vbCrLf & "SELECT o.OrderId, o.Qty, c.Name AS CustomerName FROM dbo.Orders o INNER JOIN dbo.Customers c ON o.CustomerId = c.CustomerId ")
 
         Assert.Equal("vOrders", oView.Name)
