@@ -9,7 +9,7 @@ Public Class SQLDocumenterRuleTests
     Public Sub FieldDefinitionsKeepTypesLengthsNullsDefaultsAndColumnConstraints()
         Dim oTable As New Table
         oTable.FillTableFromCreateString("[dbo].[Orders] ([OrderId] [int] IDENTITY (1, 1) NOT NULL , [Note] [varchar] (200) NULL , " &
-            "[Qty] [int] NOT NULL DEFAULT (0) CONSTRAINT [CK_Qty] CHECK ([Qty] > 0), [Code] [char] (4) NOT NULL CONSTRAINT [UQ_Code] UNIQUE CLUSTERED)")
+            "[Qty] [int] NOT NULL DEFAULT (0) CONSTRAINT [CK_Qty] CHECK ([Qty] > 0), [Code] [char] (4) NOT NULL CONSTRAINT [UQ_Code] UNIQUE CLUSTERED WITH FILLFACTOR = 80)")
 
         Assert.Equal("Orders", oTable.Name)
         Assert.Equal("dbo", oTable.Owner)
@@ -28,6 +28,7 @@ Public Class SQLDocumenterRuleTests
         Assert.True(oCode.KeyDefined)
         Assert.Equal("[UQ_Code]", oCode.KeyObject.IndexName)
         Assert.True(oCode.KeyObject.Clustered)
+        Assert.Equal(80, oCode.KeyObject.FillFactor)
     End Sub
 
     <Fact>

@@ -68,8 +68,8 @@ Public Class RuleAndDefault
 
 	''' <summary>
 	''' Name is the text before the first gcAS, matched regardless of case, without its owner, as
-	''' FillFromBindString names it, and Expresion is the text after it, both without square brackets. gcAS must occur in the text. The caller's
-	''' string is replaced by its cleaned form.
+	''' FillFromBindString names it, and Expresion is the text after it, both without square
+	''' brackets. gcAS must occur in the text. The caller's string is replaced by its cleaned form.
 	''' </summary>
 	Public Sub FillFromCreateString(ByRef sProcessString As String)
 		Dim localsProcessString As String
