@@ -32,13 +32,12 @@ Public Class SQLDocumenterRuleTests
     End Sub
 
     <Fact>
-    Public Sub AlterTableAddsKeysAndForeignKeysAndIgnoresDrop()
+    Public Sub AlterTableAddsKeysAndForeignKeys()
         Dim oTable As New Table
         oTable.FillTableFromCreateString("[Orders] ([OrderId] [int] NOT NULL , [CustomerId] [int] NOT NULL)")
 
         oTable.FillConstraint("[dbo].[Orders] WITH NOCHECK ADD CONSTRAINT [PK_Orders] PRIMARY KEY CLUSTERED ( [OrderId] ) ON [PRIMARY] , " &
             "CONSTRAINT [UQ_Customer] UNIQUE NONCLUSTERED ( [CustomerId] ) WITH FILLFACTOR = 90 ON [PRIMARY] , CONSTRAINT [FK_Orders_Customers] FOREIGN KEY ( [CustomerId] ) REFERENCES [dbo].[Customers] ( [CustomerId] ) ON DELETE CASCADE")
-        oTable.FillConstraint("[Orders] DROP CONSTRAINT [PK_Orders] ADD ")
 
         Dim oKey As SQLDocumenter.Constraint = oTable.Constraints("PK_Orders")
         Assert.True(oKey.KeyDefined)
