@@ -43,6 +43,7 @@ Public Class SQLDocumenterJobTests
             Directory.CreateDirectory(Path.Combine(sOutput, "shop_Files"))
             CallStep(oForm, "GenerateHTMLTableFile")
             CallStep(oForm, "GenerateHTMLViewFile")
+            CallStep(oForm, "GenerateHTMLFieldFile")
             CallStep(oForm, "GenerateHTMLSPFile")
             Dim sFrame As String = CallStep(oForm, "GenerateContainerHTML", "shop")
 
@@ -52,6 +53,7 @@ Public Class SQLDocumenterJobTests
             Dim sTables As String = File.ReadAllText(Path.Combine(sOutput, "shop_Files", "TablesContent.htm"))
             Assert.Contains("<FONT Class='ElementName'>Orders</FONT>", sTables)
             Assert.Contains("<font class='ReservedWords'>CREATE</font>&nbsp;<font class='ReservedWords'>TABLE</font>", sTables)
+            Assert.Matches("Bound Rule</FONT></B></TD>\s*<TD VALIGN = TOP><FONT Class='RowValues'>rPositive<", File.ReadAllText(Path.Combine(sOutput, "shop_Files", "ColumnsContent.htm")))
             Dim sViews As String = File.ReadAllText(Path.Combine(sOutput, "shop_Files", "ViewsContent.htm"))
             Assert.Contains("<FONT Class='ElementName'>vOrders</FONT>", sViews)
             Assert.Contains("<font class='ReservedWords'>CREATE</font>&nbsp;<font class='ReservedWords'>VIEW</font>", sViews)

@@ -45,7 +45,9 @@ Public Class SQLDocumenterRuleTests
         Assert.True(oKey.KeyObject.Clustered)
         Assert.Equal({"[OrderId]"}, oKey.KeyObject.Fields.Cast(Of String))
         Assert.Equal("[PRIMARY]", oKey.KeyObject.FileGroup)
-        Assert.Equal(90, oTable.Constraints("UQ_Customer").KeyObject.FillFactor)
+        Dim oUnique As SQLDocumenter.Constraint = oTable.Constraints("UQ_Customer")
+        Assert.Equal(90, oUnique.KeyObject.FillFactor)
+        Assert.Equal({"[CustomerId]"}, oUnique.KeyObject.Fields.Cast(Of String))
         Dim oForeignKey As SQLDocumenter.Constraint = oTable.Constraints("FK_Orders_Customers")
         Assert.True(oForeignKey.ForeignKey)
         Assert.Equal({"[CustomerId]"}, oForeignKey.ForeignKeyObject.Fields.Cast(Of String))
@@ -87,12 +89,13 @@ Public Class SQLDocumenterRuleTests
     <Fact>
     Public Sub ProcedureAndTriggerHeadersGiveNameOwnerAndWhatFollows()
         Dim oProcedure As New StoreProcedure
-        oProcedure.FillFromString("dbo.GetOrders @CustomerId int, @From datetime AS SELECT 1 ")
+        oProcedure.FillFromString("dbo.GetOrders @CustomerId int, @From datetime" & vbCrLf & "AS" & vbCrLf & "SELECT 1 ")
         Dim oTrigger As New Trigger
         oTrigger.FillFromString("[dbo].[trOrdersInsert] ON [dbo].[Orders] FOR INSERT AS SELECT 1 ")
 
         Assert.Equal({"GetOrders", "dbo", "@CustomerId int, @From datetime"}, {oProcedure.Name, oProcedure.Owner, oProcedure.Parameters.Trim})
         Assert.Equal({"trOrdersInsert", "dbo", "[dbo].[Orders]"}, {oTrigger.Name, oTrigger.Owner, oTrigger.Table})
+        Assert.StartsWith("<PRE>CREATE&nbsp;PROC&nbsp;dbo&nbsp;<font class='Delimiters'>.</font>GetOrders", oProcedure.DDL)
     End Sub
 
     <Fact>

@@ -62,7 +62,7 @@ Public Class StoreProcedure
 
 		' This is built from the uncleaned text, so SQL comments stay in the HTML. It must run
 		' before the cleaning below replaces the caller's string.
-		sDDL = gcSP_START_CREATE + " " + sProcessString.Substring(sProcessString.IndexOf(gcAS) + gcAS.length)
+		sDDL = gcSP_START_CREATE + " " + sProcessString
 		sDDL = ProcessSQLToHTML(sDDL)
 
 		sProcessString = CleanSQLCommentsAndDuplicateBlank(sProcessString)

@@ -591,9 +591,14 @@ Public Class Table
                             loConstraint.KeyObject.FillFactor = CType(laConstraints(liIndex + 2), Integer)
                         End If
 
-                        ' The column group comes before ON and the filegroup after it.
+                        ' The column group is the last parenthesised token before ON, and the
+                        ' filegroup comes after ON.
                         If laConstraints(liIndex) = gcON Then
-                            Dim lsIndex As String = laConstraints(liIndex - 1).Substring(1, laConstraints(liIndex - 1).Length - 2).Trim
+                            liIntIndex = liIndex - 1
+                            Do While Not laConstraints(liIntIndex).StartsWith("(")
+                                liIntIndex -= 1
+                            Loop
+                            Dim lsIndex As String = laConstraints(liIntIndex).Substring(1, laConstraints(liIntIndex).Length - 2).Trim
                             laValue = lsIndex.Split(","c)
                             For liIntIndex = 0 To laValue.Length - 1
                                 loConstraint.KeyObject.Fields.Add(laValue(liIntIndex))

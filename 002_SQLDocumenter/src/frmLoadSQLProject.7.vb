@@ -251,12 +251,12 @@ Partial Public Class frmLoadSQLProject
         sHTML += "<TR>" + gcCRLF
         '        'V0.8.0007
         sHTML += "<TD VALIGN=TOP  WIDTH=22% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Bound Rule</FONT></B></TD>" + gcCRLF
-        sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + IIf(oField.RuleValue = "", gcHTML_SPACE, oField.RuleValue) + "</FONT></TD>" + gcCRLF
+        sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + IIf(oField.RuleUsed = "", gcHTML_SPACE, oField.RuleUsed) + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
         sHTML += "<TR>" + gcCRLF
         '        'V0.8.0007
         sHTML += "<TD VALIGN=TOP  WIDTH=22% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Rule Value</FONT></B></TD>" + gcCRLF
-        sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + IIf(oField.RuleUsed = "", gcHTML_SPACE, oField.RuleUsed) + "</FONT></TD>" + gcCRLF
+        sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + IIf(oField.RuleValue = "", gcHTML_SPACE, oField.RuleValue) + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
         sHTML += "<TR>" + gcCRLF
         '        'V0.8.0007
