@@ -61,11 +61,12 @@ Public Class DocumenterLibraryTests
         Documenter.GlobalVariablesFunctionsSQL.ocTablesInFile = Nothing
         Documenter.GlobalVariablesFunctionsSQL.ocQueriesInFile = Nothing
 
-        For Each sLine As String In File.ReadAllLines(DataFile("data/shop.sql"))
+        For Each sLine As String In File.ReadAllLines(DataFile("data/shop.sql")).Concat({"CREATE TABLE dbo.Cargo (", "[Id] int NOT NULL", ")", "GO"})
             Documenter.GlobalVariablesFunctionsSQL.ParseSQLLine(sLine)
         Next
 
-        Assert.Equal({"Customers", "Orders"}, Documenter.GlobalVariablesFunctionsSQL.ocTablesInFile.Cast(Of String))
+        ' A name that ends in "go" is no GO.
+        Assert.Equal({"Customers", "Orders", "Cargo"}, Documenter.GlobalVariablesFunctionsSQL.ocTablesInFile.Cast(Of String))
         Assert.Equal({"vOrders", "GetOrders"}, Documenter.GlobalVariablesFunctionsSQL.ocQueriesInFile.Cast(Of String))
     End Sub
 

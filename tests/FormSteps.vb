@@ -63,3 +63,48 @@ Public MustInherit Class InstalledSettings
     End Sub
 
 End Class
+
+''' <summary>
+''' Answers the dialogs that a step opens, as its user would: a file dialog gets sFileName and
+''' Open, and a message box is read and closed. What each message box said is kept in order.
+''' </summary>
+Public Class DialogAnswerer
+    Implements IDisposable
+
+    Private WithEvents oTimer As New Timer With {.Interval = 100}
+    Public ReadOnly ocSaid As New List(Of String)
+    Public sFileName As String
+
+    Public Sub New()
+        oTimer.Start()
+    End Sub
+
+    Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs) Handles oTimer.Tick
+        For Each oDialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal).ToList()
+            ' Mono's message box keeps its text in this field.
+            Dim oText As FieldInfo = oDialog.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+            If oText IsNot Nothing Then
+                ocSaid.Add(CStr(oText.GetValue(oDialog)))
+                oDialog.Close()
+            Else
+                Dim ocControls As List(Of Control) = AllControls(oDialog)
+                ocControls.OfType(Of ComboBox).First(Function(o) o.DropDownStyle = ComboBoxStyle.DropDown).Text = sFileName
+                ocControls.OfType(Of Button).First(Function(o) o.Text = "Open").PerformClick()
+            End If
+        Next
+    End Sub
+
+    Private Function AllControls(ByVal oParent As Control) As List(Of Control)
+        Dim ocControls As New List(Of Control)
+        For Each oControl As Control In oParent.Controls
+            ocControls.Add(oControl)
+            ocControls.AddRange(AllControls(oControl))
+        Next
+        Return ocControls
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        oTimer.Dispose()
+    End Sub
+
+End Class

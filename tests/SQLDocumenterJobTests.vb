@@ -30,6 +30,19 @@ Public Class SQLDocumenterJobTests
             Assert.Equal("trOrdersInsert", CType(GetField(oForm, "ocTriggers"), Collection)(1).Name)
             Assert.Equal("Quantity", CType(GetField(oForm, "ocTypes"), Collection)(1).Name)
         End Using
+
+        ' Get Files itself, twice: a name ending in "go" is no GO, and the end of a file ends its
+        ' last statement, so nothing of it reaches the next file.
+        Using oForm As New SQLDocumenter.frmLoadSQLProject, oAnswerer As New DialogAnswerer
+            CallStep(oForm, "frmLoadProjectFiles_Load", Nothing, EventArgs.Empty)
+            oAnswerer.sFileName = DataFile("data/no_final_go.sql")
+            CallStep(oForm, "cmdGetFiles_Click", Nothing, EventArgs.Empty)
+            Assert.Equal({"Cargo", "Leftover"}, CType(oForm.lstTables.DataSource, ArrayList).Cast(Of SQLDocumenter.ListItem).Select(Function(o) o.Description))
+            oAnswerer.sFileName = DataFile("data/shop.sql")
+            CallStep(oForm, "cmdGetFiles_Click", Nothing, EventArgs.Empty)
+            Assert.Equal({"Customers", "Orders"}, CType(oForm.lstTables.DataSource, ArrayList).Cast(Of SQLDocumenter.ListItem).Select(Function(o) o.Description))
+            Assert.Empty(oAnswerer.ocSaid)
+        End Using
     End Sub
 
     <Fact>
@@ -60,6 +73,19 @@ Public Class SQLDocumenterJobTests
             Dim sProcedures As String = File.ReadAllText(Path.Combine(sOutput, "shop_Files", "ProceduresContent.htm"))
             Assert.Contains("<FONT Class='ElementName'>GetOrders</FONT>", sProcedures)
             Assert.Contains("<font class='Comments'>--&nbsp;orders&nbsp;of&nbsp;one&nbsp;customer", sProcedures)
+
+            ' Generate itself reports a page that can't be written and goes on to the frame and
+            ' the menu.
+            File.Delete(Path.Combine(sOutput, "shop_Files", "ViewsContent.htm"))
+            Directory.CreateDirectory(Path.Combine(sOutput, "shop_Files", "ViewsContent.htm"))
+            Using oAnswerer As New DialogAnswerer
+                CallStep(oForm, "cmdGenerate_Click", Nothing, EventArgs.Empty)
+                Assert.Equal(2, oAnswerer.ocSaid.Count)
+                Assert.StartsWith("Error:", oAnswerer.ocSaid(0))
+                Assert.Equal("Generation Complete...!!!", oAnswerer.ocSaid(1))
+            End Using
+            Assert.True(File.Exists(Path.Combine(sOutput, "frame_shop.htm")))
+            Assert.True(File.Exists(Path.Combine(sOutput, "shop_Files", "Menu.htm")))
         End Using
         Directory.Delete(sOutput, True)
     End Sub
@@ -67,15 +93,22 @@ Public Class SQLDocumenterJobTests
     <Fact>
     Public Sub StylesSavedByConfigurationReachTheNextPages()
         InstallSettings("SQLDocumenter")
-        Using oConfiguration As New SQLDocumenter.frmConfiguration
+        ' A style that the settings file lacks is added to it when saved.
+        Dim oSettings As New DataSet
+        oSettings.ReadXml(SettingsFile("SQLDocumenter"))
+        oSettings.Tables.Remove("OtherText")
+        oSettings.WriteXml(SettingsFile("SQLDocumenter"))
+        Using oConfiguration As New SQLDocumenter.frmConfiguration, oAnswerer As New DialogAnswerer
             oConfiguration.txtLiterals.ForeColor = Color.FromArgb(255, 0, 0)
             oConfiguration.txtLiterals.Font = New Font(oConfiguration.txtLiterals.Font, FontStyle.Italic)
             CallStep(oConfiguration, "cmdClose_Click", Nothing, EventArgs.Empty)
+            Assert.Empty(oAnswerer.ocSaid)
         End Using
 
         Using oForm As New SQLDocumenter.frmLoadSQLProject
             Dim sHead As String = CallStep(oForm, "GenerateHead", "shop")
             Assert.Matches("\.Literals \{    color:#ff0000;[^}]*font-style: italic;\}", sHead)
+            Assert.Contains(".OtherText {", sHead)
         End Using
     End Sub
 

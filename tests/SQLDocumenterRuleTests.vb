@@ -32,12 +32,43 @@ Public Class SQLDocumenterRuleTests
     End Sub
 
     <Fact>
+    Public Sub ColumnKeysAndReferencesNeedNoConstraintName()
+        Dim oTable As New Table
+        oTable.FillTableFromCreateString("[Orders] ([OrderId] int NOT NULL PRIMARY KEY, [Note] text, " &
+            "[CustomerId] int REFERENCES [dbo].[Customers] ([CustomerId]) ON DELETE CASCADE NOT FOR REPLICATION)")
+
+        Dim oOrderId As Field = oTable.FieldsColumn("OrderId")
+        Assert.True(oOrderId.KeyDefined)
+        Assert.Equal("PRIMARY", oOrderId.KeyObject.KeyType)
+        Assert.Equal("text", oTable.FieldsColumn("Note").FieldType)
+        Dim oCustomerId As Field = oTable.FieldsColumn("CustomerId")
+        Assert.True(oCustomerId.ForeignKey)
+        Assert.Equal({"CustomerId", "[dbo].[Customers]"}, {oCustomerId.ForeignKeyObject.FieldName, oCustomerId.ForeignKeyObject.ParentTable})
+        Assert.Equal({"[CustomerId]"}, oCustomerId.ForeignKeyObject.ParentFields.Cast(Of String))
+        Assert.True(oCustomerId.ForeignKeyObject.Cascade)
+    End Sub
+
+    <Fact>
+    Public Sub TablePageGivesEachColumnKeyARowAndEachColumnItsDomain()
+        Dim oTable As New Table
+        oTable.FillTableFromCreateString("[Orders] ([OrderId] [int] NOT NULL CONSTRAINT [PK_Orders] PRIMARY KEY, [Code] [char] (4) NOT NULL CONSTRAINT [UQ_Code] UNIQUE)")
+
+        Using oForm As New frmLoadSQLProject
+            Dim sPage As String = CallStep(oForm, "GenerateHTMLContentFromTable", oTable)
+            ' Domain, then Datatype.
+            Assert.Matches(">OrderId</FONT></TD>\s*<TD VALIGN=TOP ><FONT Class='RowValues'>\[int\]</FONT></TD>\s*<TD VALIGN=TOP ><FONT Class='RowValues'>\[int\]</FONT>", sPage)
+            Assert.Matches(">\[PK_Orders\]</FONT></TD>\s*<TD VALIGN=TOP ><FONT Class='RowValues'>PRIMARY</FONT></TD>\s*<TD VALIGN=TOP ><FONT Class='RowValues'>OrderId</FONT>", sPage)
+            Assert.Matches(">\[UQ_Code\]</FONT></TD>\s*<TD VALIGN=TOP ><FONT Class='RowValues'>UNIQUE</FONT></TD>\s*<TD VALIGN=TOP ><FONT Class='RowValues'>Code</FONT>", sPage)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AlterTableAddsKeysAndForeignKeys()
         Dim oTable As New Table
         oTable.FillTableFromCreateString("[Orders] ([OrderId] [int] NOT NULL , [CustomerId] [int] NOT NULL)")
 
         oTable.FillConstraint("[dbo].[Orders] WITH NOCHECK ADD CONSTRAINT [PK_Orders] PRIMARY KEY CLUSTERED ( [OrderId] ) ON [PRIMARY] , " &
-            "CONSTRAINT [UQ_Customer] UNIQUE NONCLUSTERED ( [CustomerId] ) WITH FILLFACTOR = 90 ON [PRIMARY] , CONSTRAINT [FK_Orders_Customers] FOREIGN KEY ( [CustomerId] ) REFERENCES [dbo].[Customers] ( [CustomerId] ) ON DELETE CASCADE")
+            "CONSTRAINT [UQ_Customer] UNIQUE NONCLUSTERED ( [CustomerId] ) WITH FILLFACTOR = 90 ON [PRIMARY] , CONSTRAINT [FK_Orders_Customers] FOREIGN KEY ( [CustomerId] ) REFERENCES [dbo].[Customers] ( [CustomerId] ) ON DELETE CASCADE NOT FOR REPLICATION")
 
         Dim oKey As SQLDocumenter.Constraint = oTable.Constraints("PK_Orders")
         Assert.True(oKey.KeyDefined)
@@ -84,6 +115,12 @@ Public Class SQLDocumenterRuleTests
         Dim aFields = oView.FieldsView.Cast(Of ViewField).Select(Function(o) o.ParentTable & "." & o.FieldName & "=" & o.AliasName)
         Assert.Equal({"o.OrderId=OrderId", "o.Qty=Qty", ".=CustomerName"}, aFields)
         Assert.Equal("c.Name", oView.FieldsView("CustomerName").Expresion.Trim)
+
+        ' A lower-case AS, a column named like FROM and a subquery with its own FROM.
+        Dim oLower As New SQLDocumenter.View
+        oLower.FillFromString("dbo.vOrders" & vbCrLf & "as" & vbCrLf & "SELECT o.OrderId, o.ValidFrom, (SELECT COUNT(*) FROM dbo.Orders x WHERE x.OrderId<o.OrderId) AS Earlier FROM dbo.Orders o ")
+        Assert.Equal({"OrderId", "ValidFrom", "Earlier"}, oLower.FieldsView.Cast(Of ViewField).Select(Function(o) o.AliasName))
+        Assert.Contains("x&nbsp;<font class='Delimiters'>.</font>OrderId&lt;o&nbsp;", oLower.DDL)
     End Sub
 
     <Fact>
@@ -96,6 +133,14 @@ Public Class SQLDocumenterRuleTests
         Assert.Equal({"GetOrders", "dbo", "@CustomerId int, @From datetime"}, {oProcedure.Name, oProcedure.Owner, oProcedure.Parameters.Trim})
         Assert.Equal({"trOrdersInsert", "dbo", "[dbo].[Orders]"}, {oTrigger.Name, oTrigger.Owner, oTrigger.Table})
         Assert.StartsWith("<PRE>CREATE&nbsp;PROC&nbsp;dbo&nbsp;<font class='Delimiters'>.</font>GetOrders", oProcedure.DDL)
+
+        ' A bracketed name with a space, and a trigger with a lower-case ON.
+        Dim oBracketed As New StoreProcedure
+        oBracketed.FillFromString("[dbo].[Get Orders] @CustomerId int" & vbCrLf & "AS" & vbCrLf & "SELECT 1 ")
+        Dim oLowerOn As New Trigger
+        oLowerOn.FillFromString("trOrdersInsert on dbo.Orders FOR INSERT AS SELECT 1 ")
+        Assert.Equal({"Get Orders", "dbo", "@CustomerId int"}, {oBracketed.Name, oBracketed.Owner, oBracketed.Parameters.Trim})
+        Assert.Equal({"trOrdersInsert", "dbo.Orders"}, {oLowerOn.Name, oLowerOn.Table})
     End Sub
 
     <Fact>
@@ -127,6 +172,10 @@ Public Class SQLDocumenterRuleTests
         Assert.False(oNotNull.Nullable)
         Assert.Equal("varchar(200)", oNullable.Type)
         Assert.True(oNullable.Nullable)
+        Dim oScaled As New SQLDocumenter.Type
+        oScaled.FillFromString("N'Price', N'decimal(10,2)', N'NULL', N'dbo' ")
+        Assert.Equal({"decimal(10,2)", "dbo"}, {oScaled.Type, oScaled.Owner})
+        Assert.True(oScaled.Nullable)
     End Sub
 
     <Fact>
@@ -137,6 +186,18 @@ Public Class SQLDocumenterRuleTests
         Assert.Matches("<font class='Literals'>'.*a.*&nbsp;b'</font>", sHTML)
         Assert.Contains("<font class='Delimiters'>[</font>T<font class='Delimiters'>]</font>", sHTML)
         Assert.Matches("<font class='Comments'>/\*(&nbsp;)+note&nbsp;\*/</font>", sHTML)
+
+        ' Angle brackets in literals, names and code are escaped.
+        sHTML = HTMLFunctions.ProcessSQLToHTML("select '<b>' FROM [a<b] WHERE a<b")
+        Assert.Contains("<font class='Literals'>'&lt;b&gt;'</font>", sHTML)
+        Assert.Contains("a&lt;b<font class='Delimiters'>]</font>", sHTML)
+        Assert.EndsWith("a&lt;b&nbsp;</PRE>", sHTML)
+        ' A line comment ends at a bare line feed, and an apostrophe or a bracket in a comment is
+        ' comment text.
+        sHTML = HTMLFunctions.ProcessSQLToHTML("x -- it's" & vbLf & "select 'a' /* f(x) */")
+        Assert.Contains("<font class='Comments'>--&nbsp;it's&nbsp;</font>" & vbCrLf & "<font class='ReservedWords'>SELECT</font>", sHTML)
+        Assert.Contains("<font class='Literals'>'a'</font>", sHTML)
+        Assert.Contains("f(x)&nbsp;*/</font>", sHTML)
     End Sub
 
     <Fact>

@@ -289,10 +289,11 @@ Module GlobalVariablesFunctionsSQL
 
         If bGrant Then 'GRANT DON'T USE "GO", BUT DON'T USE SEMICOMMA ";"
             ' Example: the body "Orders (Id int) GO" trims to length 18, so characters from index
-            ' 16 are compared with GO, and "Orders (Id int) " is kept.
+            ' 16 are compared with GO, and "Orders (Id int) " is kept. GO must stand as a word of
+            ' its own, so a name such as Cargo does not end the statement.
             iInitGoIndex = sWord.Trim.Length - gcGO.length
             If iInitGoIndex > -1 Then
-                If sWord.Trim.ToUpper.Substring(iInitGoIndex) = gcGO Then
+                If sWord.Trim.ToUpper.Substring(iInitGoIndex) = gcGO AndAlso (iInitGoIndex = 0 OrElse Char.IsWhiteSpace(sWord.Trim, iInitGoIndex - 1)) Then
                     sWord = sWord.Trim.Substring(0, iInitGoIndex)
                     enumSentenceType = genumSentenceType.GO
                     bGrant = False
@@ -442,16 +443,20 @@ Module GlobalVariablesFunctionsSQL
         sProcessString = CleanSQLCommentsAndDuplicateBlank(sProcessString)
         ' As for views, the name lies before the first " AS ", and a missing AS throws to the
         ' caller.
-        Dim oNameOwner As NameOwnerParts = FindOwnerTable(sProcessString.Substring(0, sProcessString.ToUpper.IndexOf(gcAS)).Trim)
+        Dim sHeader As String = sProcessString.Substring(0, sProcessString.ToUpper.IndexOf(gcAS)).Trim
+        Dim oNameOwner As NameOwnerParts = FindOwnerTable(sHeader)
         sProcedure = oNameOwner.sTable
-        If sProcedure.ToUpper.IndexOf(gcSP_PART_NAME) >= 0 Then
+        ' Only a name that starts with gcSP_PART_NAME loses it.
+        If sProcedure.ToUpper.IndexOf(gcSP_PART_NAME) = 0 Then
             sProcedure = sProcedure.Substring(gcSP_PART_NAME.length).Trim
         End If
 
-        If sProcedure.IndexOf("""") > -1 Or sProcedure.IndexOf("[") > -1 Then
-            If sProcedure.IndexOf("[") > -1 Then 'TO DISTINGUISH IF ITS NAME BETWEEN [] BLONGS TO OWNER OR NAME
-                iCutLenght = sProcedure.IndexOf("]", 2) + 1
-                sProcedure = sProcedure.Substring(1, iCutLenght)
+        ' FindOwnerTable has already removed the brackets, so they are looked for in the header.
+        If sProcedure.IndexOf("""") > -1 Or sHeader.IndexOf("[") > -1 Then
+            If sHeader.IndexOf("[") > -1 Then 'TO DISTINGUISH IF ITS NAME BETWEEN [] BLONGS TO OWNER OR NAME
+                ' A bracketed name may hold spaces, so the name ends at the first space outside
+                ' brackets.
+                sProcedure = FindOwnerTable(GetSQLStringBeforeSeparator(sHeader, " ")).sTable
             Else
                 iCutLenght = sProcedure.IndexOf("""", 2) + 1
                 sProcedure = sProcedure.Substring(0, iCutLenght)

@@ -30,5 +30,7 @@ Public Class frmAbout
         psi.FileName = "IExplore.exe"
         psi.Arguments = sCompany
         prc = Process.Start(psi)
+        ' The browser goes on running; only this handle to it is released.
+        If Not prc Is Nothing Then prc.Dispose()
     End Sub
 End Class

@@ -220,10 +220,10 @@ Public Class Field
 		FieldName = sFieldValues(0).Trim().Replace("[", "").Replace("]", "")
 		FieldType = sFieldValues(1)
 		' Index 2 is the term after the type. For "Name|varchar|(50)|NULL" it is "(50)", IndexOf
-		' gives 0, and FieldLength becomes "(50)", brackets included. A definition with fewer than
-		' three terms throws IndexOutOfRangeException here.
-		iStartPosForLength = sFieldValues(2).IndexOf("(")
-		' Both are reset for each definition. The loop below only ever sets KeyDefined to True.
+		' gives 0, and FieldLength becomes "(50)", brackets included. A definition of only a name
+		' and a type has no length.
+		iStartPosForLength = If(sFieldValues.Length > 2, sFieldValues(2).IndexOf("("), -1)
+		' Both are reset for each definition. The loop below only ever sets them to True.
 		ForeignKey = False
 		KeyDefined = False
 
@@ -288,12 +288,18 @@ Public Class Field
 					bProcessingKey = False
 					bProcessingForeignKey = True
 					bProcessingCheck = False
+					bForeignKey = True
 					oForeignKeyObject = New ForeignKey()
+					oForeignKeyObject.FieldName = FieldName
 					If bProcessingConstraint Then
 						bProcessingConstraint = False
 						oForeignKeyObject.ForeignKeyName = sConstraintName.Trim()
 					End If
-					oForeignKeyObject.ParentFields.Add(sFieldValues(iAt + 1))
+					' The parent table follows REFERENCES, then its optional column group.
+					oForeignKeyObject.ParentTable = sFieldValues(iAt + 1)
+					If sFieldValues.Length > iAt + 2 AndAlso sFieldValues(iAt + 2).StartsWith("(") Then
+						oForeignKeyObject.ParentFields.Add(sFieldValues(iAt + 2).Trim("("c, ")"c))
+					End If
 
 				Case GlobalVariablesFunctions.gcCHECK
 					bProcessingKey = False
@@ -313,15 +319,15 @@ Public Class Field
 					bProcessingForeignKey = False
 					bProcessingCheck = False
 					oKeyObject = New Index()
-					' Only a named key sets KeyDefined, IndexName, KeyType and Clustered. An
-					' unnamed PRIMARY or UNIQUE still replaces KeyObject with a fresh Index, but
-					' KeyDefined stays False.
+					' A named or unnamed key sets KeyDefined, KeyType, Clustered and its column.
+					' Only a named key sets IndexName.
+					bKeyDefined = True
+					oKeyObject.KeyType = sFieldValues(iAt)
+					oKeyObject.Clustered = False
+					oKeyObject.ColumnsIndex = FieldName
 					If bProcessingConstraint Then
 						bProcessingConstraint = False
-						bKeyDefined = True
 						oKeyObject.IndexName = sConstraintName.Trim()
-						oKeyObject.KeyType = sFieldValues(iAt)
-						oKeyObject.Clustered = False
 					End If
 
 				Case GlobalVariablesFunctions.gcCONSTRAINT 'table based constraint defined
@@ -341,12 +347,9 @@ Public Class Field
 							oForeignKeyObject.OnAction = GlobalVariablesFunctions.gcUPDATE
 						End If
 						If sFieldValues(iAt) = GlobalVariablesFunctions.gcCASCADE Then
-							' Cascade is rewritten on every term after REFERENCES, so it ends True
-							' only when CASCADE is the last term of the definition. "ON DELETE
-							' CASCADE NOT FOR REPLICATION" leaves it False.
+							' Once set, Cascade stays True through later terms such as NOT FOR
+							' REPLICATION.
 							oForeignKeyObject.Cascade = True
-						Else
-							oForeignKeyObject.Cascade = False
 						End If
 
 					ElseIf bProcessingKey Then

@@ -40,38 +40,47 @@ Module HTMLFunctions
             Select Case sCharacter
                 'Literature delimiter
                 Case "'"
-                    ' Each quote flips the literal state. The opening quote first flushes the
-                    ' pending word, and the closing quote writes the buffered literal text and
-                    ' ends the Literals font opened here.
-                    bStartLiteral = Not bStartLiteral
-                    If bStartLiteral Then
-                        '-- Process it as a word...
-                        sReturnString &= ProcessWord(bStartFieldDelimiter, bStartLiteral, bStartCommentInLine, bStartComment, nCount, sStringProcessed, sBuffer)
-                        sReturnString &= "<font class='Literals'>" & sCharacter
+                    ' Inside a comment a quote is plain text. Elsewhere each quote flips the
+                    ' literal state. The opening quote first flushes a pending word as code, and
+                    ' the closing quote writes the buffered literal text and ends the Literals font
+                    ' opened here.
+                    If bStartComment Or bStartCommentInLine Then
+                        sBuffer &= sCharacter
                     Else
-                        sReturnString &= sBuffer & sCharacter & "</font>"
+                        If Not bStartLiteral Then
+                            '-- Process it as a word...
+                            If sBuffer <> "" Then
+                                sReturnString &= ProcessWord(bStartFieldDelimiter, bStartLiteral, bStartCommentInLine, bStartComment, nCount, sStringProcessed, sBuffer)
+                            End If
+                            sReturnString &= "<font class='Literals'>" & sCharacter
+                        Else
+                            sReturnString &= sBuffer.Replace("<", "&lt;").Replace(">", "&gt;") & sCharacter & "</font>"
+                        End If
+                        bStartLiteral = Not bStartLiteral
+                        sBuffer = ""
                     End If
-                    sBuffer = ""
 
                 Case "[", "]"
                     ' Either bracket flips the same flag as a double quote, so the flag only
                     ' tracks alternation, not which delimiter opened the name.
                     bStartFieldDelimiter = Not bStartFieldDelimiter
                     If bStartFieldDelimiter Then
-                        sReturnString &= "<font class='Delimiters'>" & sCharacter & "</font>"
+                        ' Text buffered right before the opening delimiter, such as the "=" of
+                        ' "a=[b]", is written first.
+                        sReturnString &= sBuffer.Replace("<", "&lt;").Replace(">", "&gt;") & "<font class='Delimiters'>" & sCharacter & "</font>"
                     Else
-                        ' On close, the text buffered since the last space is written before the
-                        ' delimiter.
-                        sReturnString &= sBuffer & "<font class='Delimiters'>" & sCharacter & "</font>"
+                        ' On close, the text buffered since the last space is written, escaped,
+                        ' before the delimiter.
+                        sReturnString &= sBuffer.Replace("<", "&lt;").Replace(">", "&gt;") & "<font class='Delimiters'>" & sCharacter & "</font>"
                     End If
                     sBuffer = ""
 
                 Case """"
                     bStartFieldDelimiter = Not bStartFieldDelimiter 'This is quoted identifier delimiter
                     If bStartFieldDelimiter Then
-                        sReturnString &= "<font class='Delimiters'>" & sCharacter & "</font>"
+                        sReturnString &= sBuffer.Replace("<", "&lt;").Replace(">", "&gt;") & "<font class='Delimiters'>" & sCharacter & "</font>"
                     Else
-                        sReturnString &= sBuffer & "<font class='Delimiters'>" & sCharacter & "</font>"
+                        sReturnString &= sBuffer.Replace("<", "&lt;").Replace(">", "&gt;") & "<font class='Delimiters'>" & sCharacter & "</font>"
                     End If
                     sBuffer = ""
 
@@ -86,6 +95,9 @@ Module HTMLFunctions
 
                         sReturnString &= "<font class='Delimiters'>" & sCharacter & "</font>"
                         sBuffer = ""
+                    Else
+                        ' Inside a block comment they are kept as comment text.
+                        sBuffer &= sCharacter
                     End If
 
                 Case " ", vbTab, vbCr, vbLf
@@ -93,10 +105,10 @@ Module HTMLFunctions
                     sBuffer = sBuffer.Trim
                     If sBuffer <> "" Then
                         sReturnString &= ProcessWord(bStartFieldDelimiter, bStartLiteral, bStartCommentInLine, bStartComment, nCount, sStringProcessed, sBuffer)
-                    Else
-                        ' This is reached only when no word is pending. ProcessWord already
-                        ' appends gcHTML_SPACE after each word, so only extra whitespace is
-                        ' written here.
+                    End If
+                    ' ProcessWord already appends gcHTML_SPACE after each word, so a space or tab
+                    ' is written only when no word was pending. A line feed always ends the line.
+                    If sBuffer = "" Or sCharacter = vbLf Then
                         Select Case sCharacter
                             Case " "
                                 sReturnString &= gcHTML_SPACE
@@ -204,12 +216,15 @@ Module HTMLFunctions
             ' reserved word stays plain.
             sReturnVariable = sWord.Replace("<", "&lt;").Replace(">", "&gt;") & gcHTML_SPACE
         Else
+            ' Code and comment text is escaped before any markup is added to it.
+            sWord = sWord.Replace("<", "&lt;").Replace(">", "&gt;")
+
             '-- Ok, look if there is a comment start...
             If sWord.IndexOf(scCOMMENT_STARTLINE) > -1 Then
                 '-- Output what is before the comment...
                 sComment = sWord.Substring(0, CType(sWord.IndexOf(scCOMMENT_STARTLINE), Integer))
-                sComment = CType(IIf(sComment = "", "", ReturnHTMLKeyword(sComment)), String)
                 sComment = sComment.Replace("<", "&lt;").Replace(">", "&gt;")
+                sComment = CType(IIf(sComment = "", "", ReturnHTMLKeyword(sComment)), String)
 
                 '-- And now the comment...
                 sWord = sWord.Substring(CType(sWord.IndexOf(scCOMMENT_STARTLINE), Integer))
@@ -223,8 +238,8 @@ Module HTMLFunctions
             If sWord.IndexOf(scCOMMENT_START) > -1 Then
                 '-- Output what is before the comment...
                 sComment = sWord.Substring(0, CType(sWord.IndexOf(scCOMMENT_START), Integer))
-                sComment = CType(IIf(sComment = "", "", ReturnHTMLKeyword(sComment)), String)
                 sComment = sComment.Replace("<", "&lt;").Replace(">", "&gt;")
+                sComment = CType(IIf(sComment = "", "", ReturnHTMLKeyword(sComment)), String)
 
                 '-- And now the comment...
                 sWord = sWord.Substring(CType(sWord.IndexOf(scCOMMENT_START), Integer))
@@ -236,8 +251,8 @@ Module HTMLFunctions
 
             '-- Ok, look if there is a comment end...
             If sWord.IndexOf(scCOMMENT_FINISH) > -1 Then
-                '-- Output the comment up to its end...
-                sComment = sWord.Substring(0, CType(sWord.IndexOf(scCOMMENT_FINISH) + scCOMMENT_FINISH.length, Integer)) & "</font>"
+                '-- Output the comment up to its end, after any code that came before it...
+                sComment &= sWord.Substring(0, CType(sWord.IndexOf(scCOMMENT_FINISH) + scCOMMENT_FINISH.length, Integer)) & "</font>"
 
                 '-- And now what follows the comment...
                 If sWord.length = scCOMMENT_FINISH.length Then
@@ -250,7 +265,7 @@ Module HTMLFunctions
                 bStartComment = False
             End If
 
-            ' While either kind of comment is open, the word is emitted as is, with no keyword
+            ' While either kind of comment is open, the word is emitted with no keyword
             ' highlighting.
             If bStartComment Or bStartCommentInLine Then
                 sReturnVariable = (sComment & sWord) & gcHTML_SPACE

@@ -34,11 +34,16 @@ Public Class Settings
 		Try
 			ds.ReadXml(sFile)
 			dt = ds.Tables(nomNodo)
+			' A section the file lacks is added to it, with one row for its settings.
+			If dt Is Nothing Then
+				dt = ds.Tables.Add(nomNodo)
+				dt.Rows.Add()
+			End If
 			dt.Rows(0).Item(nomDato) = newValor
 			ds.WriteXml(sFile)
 		Catch fileEx As System.IO.FileNotFoundException
 			' When the file is missing, a new one is created holding only this setting.
-			Dim xmlWrtFile As New System.Xml.XmlTextWriter(sFile, System.Text.Encoding.ASCII)
+			Dim xmlWrtFile As New System.Xml.XmlTextWriter(sFile, System.Text.Encoding.UTF8)
 			With xmlWrtFile
 				.WriteStartDocument()
 				.WriteStartElement(nomNodo)

@@ -70,21 +70,21 @@ Public Class StoreProcedure
 
 		sName = FindOwnerTable(sPart).sTable
 		sOwner = FindOwnerTable(sPart).sOwner
-		' Assumes gcSP_PART_NAME sits at the start, since that many characters are cut from the
-		' front.
-		If sName.ToUpper.IndexOf(gcSP_PART_NAME) >= 0 Then
+		' Only a name that starts with gcSP_PART_NAME loses it, since that many characters are cut
+		' from the front.
+		If sName.ToUpper.IndexOf(gcSP_PART_NAME) = 0 Then
 			sName = sName.Substring(gcSP_PART_NAME.length).Trim
 		End If
 
 		' A quoted or bracketed name may hold spaces, so it ends at the closing delimiter, and the
 		' rest becomes Parameters. For """My Proc"" @a int", Name keeps its quotes and Parameters
-		' is " @a int".
-		If (sName.IndexOf("""") > -1) Or (sName.IndexOf("[") > -1) Then
+		' is " @a int". FindOwnerTable has already removed the brackets, so they are looked for in
+		' sPart: for "dbo.[My Proc] @a int", Name is "My Proc" and Parameters is "@a int".
+		If (sName.IndexOf("""") > -1) Or (sPart.IndexOf("[") > -1) Then
 			Dim iPos As Integer
-			If sName.IndexOf("[") > -1 Then
-				iPos = sName.IndexOf("]", 2) + 1
-				sParameters = sName.Substring(iPos)
-				sName = sName.Substring(1, iPos)
+			If sPart.IndexOf("[") > -1 Then
+				sName = FindOwnerTable(GetSQLStringBeforeSeparator(sPart, " ", True)).sTable
+				sParameters = sPart
 			Else
 				iPos = sName.IndexOf("""", 2) + 1
 				sParameters = sName.Substring(iPos)

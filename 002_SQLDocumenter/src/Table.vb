@@ -553,10 +553,10 @@ Public Class Table
                         If laConstraints(liIndex) = gcUPDATE Then
                             loConstraint.ForeignKeyObject.OnAction = gcUPDATE
                         End If
+                        ' Once set, Cascade stays True through later terms such as NOT FOR
+                        ' REPLICATION.
                         If laConstraints(liIndex) = gcCASCADE Then
                             loConstraint.ForeignKeyObject.Cascade = True
-                        Else
-                            loConstraint.ForeignKeyObject.Cascade = False
                         End If
 
                         ' The token before REFERENCES holds the child columns and the token

@@ -16,8 +16,8 @@ Public Class Trigger
 
 #Region " Constants "
     ''' <summary>
-    ''' Matched case-sensitively, with the spaces included. The first occurrence splits the
-    ''' trigger name from the table.
+    ''' Matched in the upper-cased text, with the spaces included. The first occurrence
+    ''' splits the trigger name from the table.
     ''' </summary>
     Private Const mcON As String = " ON " 'Constant used to extract the name of the table to which the trigger applies
 #End Region
@@ -114,7 +114,7 @@ Public Class Trigger
         Dim liIndex, liIndex2 As Integer
 
         ' Throws if the text has no " ON ".
-        lsTemp = sProcessString.Substring(0, sProcessString.IndexOf(mcON)).Trim
+        lsTemp = sProcessString.Substring(0, sProcessString.ToUpper.IndexOf(mcON)).Trim
         Dim laLine() As String = lsTemp.Split("."c)
 
         ' Three parts read as database, owner and name, and two parts as owner and name. A
@@ -132,7 +132,7 @@ Public Class Trigger
 
         sName = sName.Trim
 
-        liIndex = sProcessString.IndexOf(mcON)
+        liIndex = sProcessString.ToUpper.IndexOf(mcON)
         ' The table runs up to the next blank and keeps any owner and brackets. "trg ON
         ' [dbo].[t] FOR INSERT" gives "[dbo].[t]". With no blank after it, Substring throws.
         sTable = sProcessString.Substring(liIndex + mcON.Length).Trim

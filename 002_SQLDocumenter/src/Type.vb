@@ -70,8 +70,8 @@ Public Class [Type]
 
         sProcessString = CleanSQLCommentsAndDuplicateBlank(sProcessString)
         ' Example: "t, int, NOT NULL, dbo" gives four parts: name t, type int, NOT NULL, owner
-        ' dbo.
-        sTypeInfoElements = sProcessString.Trim.Split(New [Char]() {Chr(44)})
+        ' dbo. A comma inside parentheses, as in "decimal(10,2)", does not split.
+        sTypeInfoElements = System.Text.RegularExpressions.Regex.Split(sProcessString.Trim, ",(?![^(]*\))")
 
         sName = sTypeInfoElements(mcsNAME_POS).Trim.Replace("[", "").Replace("]", "")
         If sName.IndexOf("N'") > -1 Then sName = GetStringBetweenDelimiters(sName, "N'", "'", -1) 'In some DBMS the name starts with N'<table_name>'

@@ -93,7 +93,7 @@ Public Class View
         sParameters = GetSQLStringBeforeSeparator(sParameters, " ", True)
         sName = FindOwnerTable(sParameters).sTable
         sOwner = FindOwnerTable(sParameters).sOwner
-        sFieldsString = sProcessString.Substring(sProcessString.IndexOf(gcAS) + gcAS.length)
+        sFieldsString = sProcessString.Substring(nIndexOfAS + gcAS.length)
         GetFieldsFromString(sFieldsString)
         ' Each pass takes one field off the front of sFieldsString until none is left. The
         ' body always runs at least once.
@@ -113,7 +113,8 @@ Public Class View
 #Region " Private Functions "
     ''' <summary>
     ''' Cuts the text down to the select list between SELECT or DISTINCT and FROM. Words inside
-    ''' quotes or brackets are not tested. If no FROM is found, the result is "".
+    ''' quotes, brackets or parentheses, such as a subquery, are not tested. If no FROM is found,
+    ''' the result is "".
     ''' </summary>
     Private Sub GetFieldsFromString(ByRef sFieldsProcessed As String)
         Dim sPreviousCharacter As String
@@ -122,6 +123,7 @@ Public Class View
         Dim sActualCharacter As String
         Dim sExpressionToProcess As String = ""
         Dim sActualExpression As String = ""
+        Dim nCountParenthesis As Integer
 
         nIndex = 0
         Do
@@ -135,18 +137,21 @@ Public Class View
                     ' ] always ends it.
                     Case Chr(39), Chr(34), Chr(91) : bInsideDelimiter = Not bInsideDelimiter 'Look for ', " and [ char
                     Case Chr(93) : bInsideDelimiter = False 'Look for ] char
+                    Case Chr(40) : nCountParenthesis += 1 'look for ( char
+                    Case Chr(41) : nCountParenthesis -= 1 'delete for ) char
                     ' Words are only tested at a space, so the final word of the text is never
                     ' checked for FROM.
                     Case Chr(32) 'Look for white spaces
-                        If Not bInsideDelimiter Then
+                        If Not bInsideDelimiter And nCountParenthesis = 0 Then
                             Select Case sActualExpression.ToUpper.Trim
                                 Case gcSELECT.trim, gcDISTINCT.trim : sActualExpression = ""
                                 Case gcFROM.trim : sFieldsProcessed = sExpressionToProcess : Exit Sub
                                 Case Else
-                                    ' Catches FROM joined to the end of a word. For example,
-                                    ' "col)FROM" keeps "col)".
-                                    nIndexOf = sActualExpression.ToUpper.IndexOf(gcFROM.trim)
-                                    If nIndexOf > -1 Then
+                                    ' Catches FROM joined to the end of a word after a character
+                                    ' that can't end a name. For example, "col)FROM" keeps
+                                    ' "col)", while a column such as ValidFrom stays whole.
+                                    nIndexOf = System.Text.RegularExpressions.Regex.Match(sActualExpression, "(?<=[^\w@#$])FROM\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase).Index
+                                    If nIndexOf > 0 Then
                                         sFieldsProcessed = sExpressionToProcess & sActualExpression.Substring(0, nIndexOf)
                                         Exit Sub
                                     End If

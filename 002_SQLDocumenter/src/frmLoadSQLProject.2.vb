@@ -309,6 +309,9 @@ Partial Public Class frmLoadSQLProject
             sSQLComplete += " " & sLine & " "
             sLine = oDBFile.ReadLine
         Loop
+        ' The end of the file ends its last statement as GO does, so no text is left over for
+        ' the next file.
+        ParseSQLLine(gcGO)
         oDBFile.Close()
 
         If ocListTables.Count > 0 Then

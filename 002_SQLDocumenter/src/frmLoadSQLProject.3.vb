@@ -17,13 +17,13 @@ Partial Public Class frmLoadSQLProject
 
         enumFoundSentence = enumCurrentSentence
 
-        ' Inside a sentence, the start type is returned for each word until a word whose trimmed,
-        ' upper-cased text ends with gcGO. That word comes back in sWord without the GO suffix and
-        ' trimmed, and the call returns GO.
+        ' Inside a sentence, the start type is returned for each word until the trimmed,
+        ' upper-cased text ends with gcGO as a word of its own, so a name such as Cargo does not
+        ' end it. The text comes back in sWord without the GO and trimmed, and the call returns GO.
         If bMoreThanOneWord = True Then
             nLocation = sWord.Trim.Length - gcGO.length
             If nLocation > -1 Then
-                If sWord.Trim.ToUpper.Substring(nLocation) = gcGO Then
+                If sWord.Trim.ToUpper.Substring(nLocation) = gcGO AndAlso (nLocation = 0 OrElse Char.IsWhiteSpace(sWord.Trim, nLocation - 1)) Then
                     sWord = sWord.Trim.Substring(0, nLocation)
                     enumFoundSentence = genumSentenceType.GO
                     bMoreThanOneWord = False
@@ -327,7 +327,7 @@ Partial Public Class frmLoadSQLProject
         End If
 
         ' Each page is generated in its own Try, so one failing page is reported and the following
-        ' pages are still attempted.
+        ' pages are still attempted. The progress form stays open for them until the end.
         Try
             If chkTables.Checked = True Then
                 GenerateHTMLTableFile()
@@ -336,8 +336,6 @@ Partial Public Class frmLoadSQLProject
             Me.Refresh()
         Catch oEx As Exception
             Cursor.Current = Cursors.Default
-            oFrmProgress.Close()
-            oFrmProgress = Nothing
             lblStatus.Text = ""
             MessageBox.Show("Error:" & oEx.Message)
         End Try
@@ -350,8 +348,6 @@ Partial Public Class frmLoadSQLProject
             Me.Refresh()
         Catch oEx As Exception
             Cursor.Current = Cursors.Default
-            oFrmProgress.Close()
-            oFrmProgress = Nothing
             lblStatus.Text = ""
             MessageBox.Show("Error:" & oEx.Message)
         End Try
@@ -364,8 +360,6 @@ Partial Public Class frmLoadSQLProject
             Me.Refresh()
         Catch oEx As Exception
             Cursor.Current = Cursors.Default
-            oFrmProgress.Close()
-            oFrmProgress = Nothing
             lblStatus.Text = ""
             MessageBox.Show("Error:" & oEx.Message)
         End Try
@@ -378,8 +372,6 @@ Partial Public Class frmLoadSQLProject
             Me.Refresh()
         Catch oEx As Exception
             Cursor.Current = Cursors.Default
-            oFrmProgress.Close()
-            oFrmProgress = Nothing
             lblStatus.Text = ""
             MessageBox.Show("Error:" & oEx.Message)
         End Try
@@ -393,8 +385,6 @@ Partial Public Class frmLoadSQLProject
             Me.Refresh()
         Catch oEx As Exception
             Cursor.Current = Cursors.Default
-            oFrmProgress.Close()
-            oFrmProgress = Nothing
             lblStatus.Text = ""
             MessageBox.Show("Error:" & oEx.Message)
         End Try
@@ -407,8 +397,6 @@ Partial Public Class frmLoadSQLProject
             Me.Refresh()
         Catch oEx As Exception
             Cursor.Current = Cursors.Default
-            oFrmProgress.Close()
-            oFrmProgress = Nothing
             lblStatus.Text = ""
             MessageBox.Show("Error:" & oEx.Message)
         End Try
@@ -421,8 +409,6 @@ Partial Public Class frmLoadSQLProject
             Me.Refresh()
         Catch oEx As Exception
             Cursor.Current = Cursors.Default
-            oFrmProgress.Close()
-            oFrmProgress = Nothing
             lblStatus.Text = ""
             MessageBox.Show("Error:" & oEx.Message)
         End Try
@@ -435,8 +421,6 @@ Partial Public Class frmLoadSQLProject
             Me.Refresh()
         Catch oEx As Exception
             Cursor.Current = Cursors.Default
-            oFrmProgress.Close()
-            oFrmProgress = Nothing
             lblStatus.Text = ""
             MessageBox.Show("Error:" & oEx.Message)
         End Try
@@ -449,8 +433,6 @@ Partial Public Class frmLoadSQLProject
             Me.Refresh()
         Catch oEx As Exception
             Cursor.Current = Cursors.Default
-            oFrmProgress.Close()
-            oFrmProgress = Nothing
             lblStatus.Text = ""
             MessageBox.Show("Error:" & oEx.Message)
         End Try
@@ -463,8 +445,6 @@ Partial Public Class frmLoadSQLProject
             Me.Refresh()
         Catch oEx As Exception
             Cursor.Current = Cursors.Default
-            oFrmProgress.Close()
-            oFrmProgress = Nothing
             lblStatus.Text = ""
             MessageBox.Show("Error:" & oEx.Message)
         End Try

@@ -72,7 +72,6 @@ Partial Public Class frmLoadSQLProject
                     ' A failing item is reported and skipped. The loop goes on with the next item,
                     ' and both files are still finished and closed afterwards.
                     System.Windows.Forms.Cursor.Current = Cursors.Default
-                    Me.oFrmProgress.Close()
                     Me.lblStatus.Text = ""
                     System.Windows.Forms.MessageBox.Show("Error:" + ex.Message)
                 End Try
@@ -135,7 +134,6 @@ Partial Public Class frmLoadSQLProject
                     oStreamHTMLViewsIndex.WriteLine(sElemento)
                 Catch ex As Exception
                     System.Windows.Forms.Cursor.Current = Cursors.Default
-                    Me.oFrmProgress.Close()
                     Me.lblStatus.Text = ""
                     System.Windows.Forms.MessageBox.Show("Error:" + ex.Message)
                 End Try
@@ -201,7 +199,6 @@ Partial Public Class frmLoadSQLProject
                         oStreamHTMLFieldsIndex.WriteLine(sElemento)
                     Catch ex As Exception
                         System.Windows.Forms.Cursor.Current = Cursors.Default
-                        Me.oFrmProgress.Close()
                         Me.lblStatus.Text = ""
                         System.Windows.Forms.MessageBox.Show("Error:" + ex.Message)
                     End Try
@@ -269,7 +266,6 @@ Partial Public Class frmLoadSQLProject
                             oStreamHTMLIndexesIndex.WriteLine(sElemento)
                         Catch ex As Exception
                             System.Windows.Forms.Cursor.Current = Cursors.Default
-                            Me.oFrmProgress.Close()
                             Me.lblStatus.Text = ""
                             System.Windows.Forms.MessageBox.Show("Error:" + ex.Message)
                         End Try
@@ -338,7 +334,6 @@ Partial Public Class frmLoadSQLProject
                             oStreamHTMLFKIndex.WriteLine(sElemento)
                         Catch ex As Exception
                             System.Windows.Forms.Cursor.Current = Cursors.Default
-                            Me.oFrmProgress.Close()
                             Me.lblStatus.Text = ""
                             System.Windows.Forms.MessageBox.Show("Error:" + ex.Message)
                         End Try
@@ -403,7 +398,6 @@ Partial Public Class frmLoadSQLProject
                     oStreamHTMLSPIndex.WriteLine(sElemento)
                 Catch ex As Exception
                     System.Windows.Forms.Cursor.Current = Cursors.Default
-                    Me.oFrmProgress.Close()
                     Me.lblStatus.Text = ""
                     System.Windows.Forms.MessageBox.Show("Error:" + ex.Message)
                 End Try
@@ -466,7 +460,6 @@ Partial Public Class frmLoadSQLProject
                     oStreamHTMLTriggerIndex.WriteLine(sElemento)
                 Catch ex As Exception
                     System.Windows.Forms.Cursor.Current = Cursors.Default
-                    Me.oFrmProgress.Close()
                     Me.lblStatus.Text = ""
                     System.Windows.Forms.MessageBox.Show("Error:" + ex.Message)
                 End Try

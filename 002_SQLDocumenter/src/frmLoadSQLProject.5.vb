@@ -55,7 +55,6 @@ Partial Public Class frmLoadSQLProject
 
                 Catch ex As Exception
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-                    oFrmProgress.Close()
                     Me.lblStatus.Text = ""
                     MessageBox.Show("Error:" & ex.Message)
                 End Try
@@ -119,7 +118,6 @@ Partial Public Class frmLoadSQLProject
 
                 Catch ex As Exception
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-                    oFrmProgress.Close()
                     Me.lblStatus.Text = ""
                     MessageBox.Show("Error:" & ex.Message)
                 End Try
@@ -179,7 +177,6 @@ Partial Public Class frmLoadSQLProject
 
                 Catch ex As Exception
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-                    oFrmProgress.Close()
                     Me.lblStatus.Text = ""
                     MessageBox.Show("Error:" & ex.Message)
                 End Try
@@ -296,8 +293,14 @@ Partial Public Class frmLoadSQLProject
         sBuffer = ""
         If ((enumFontStyle And FontStyle.Bold) <> 0) Then sBuffer = sBuffer & "    font-weight: bold;"
         If ((enumFontStyle And FontStyle.Italic) <> 0) Then sBuffer = sBuffer & "    font-style: italic;"
-        If ((enumFontStyle And FontStyle.Strikeout) <> 0) Then sBuffer = sBuffer & "    text-decoration: line-through;"
-        If ((enumFontStyle And FontStyle.Underline) <> 0) Then sBuffer = sBuffer & "    text-decoration: underline;"
+        ' Strikeout and underline share one text-decoration declaration.
+        If ((enumFontStyle And FontStyle.Strikeout) <> 0) And ((enumFontStyle And FontStyle.Underline) <> 0) Then
+            sBuffer = sBuffer & "    text-decoration: line-through underline;"
+        ElseIf ((enumFontStyle And FontStyle.Strikeout) <> 0) Then
+            sBuffer = sBuffer & "    text-decoration: line-through;"
+        ElseIf ((enumFontStyle And FontStyle.Underline) <> 0) Then
+            sBuffer = sBuffer & "    text-decoration: underline;"
+        End If
 
         ConvertFontStyleToHTML = sBuffer
 
@@ -424,7 +427,7 @@ Partial Public Class frmLoadSQLProject
         sBuffer = "<html>"
         sBuffer = sBuffer & "<style>"
         sBuffer = sBuffer & "<!--"
-        sBuffer = sBuffer & "..a:link { color:000000; font-family:Arial; font-size:8pt; font-style: normal;}"
+        sBuffer = sBuffer & "a:link { color:#000000; font-family:Arial; font-size:8pt; font-style: normal;}"
         sBuffer = sBuffer & GenerateStyles()
         sBuffer = sBuffer & "//-->"
         sBuffer = sBuffer & "</style>"

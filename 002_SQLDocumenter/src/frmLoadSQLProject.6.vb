@@ -34,7 +34,7 @@ Partial Public Class frmLoadSQLProject
 
         GenerateMenuHTML &= "<style>"
         GenerateMenuHTML &= "<!--"
-        GenerateMenuHTML &= "..a:link { color:000000; font-family:Arial; font-size:8pt; font-style: normal;}"
+        GenerateMenuHTML &= "a:link { color:#000000; font-family:Arial; font-size:8pt; font-style: normal;}"
         GenerateMenuHTML &= GenerateStyles()
         GenerateMenuHTML &= "//-->"
         GenerateMenuHTML &= "</style>"
@@ -149,6 +149,7 @@ Partial Public Class frmLoadSQLProject
 
         Dim sKeyName As String
         Dim sKeyType As String
+        Dim sKeyRows As String = ""
         Dim i As Integer
 
         sHTML &= "<TABLE WIDTH=100% CELLPADDING=1 BORDER=2>" & vbNewLine
@@ -193,17 +194,21 @@ Partial Public Class frmLoadSQLProject
         sHTML &= "<TD VALIGN=TOP  WIDTH=80 bgcolor=lemonchiffon><B><FONT Class='RowTiTles'>NULL</FONT></B></TD>" & vbNewLine
         sHTML &= "<TD VALIGN=TOP  + vbNewLine WIDTH=210 bgcolor=lemonchiffon><B><FONT Class='RowTiTles'>Definition</FONT></B></TD>" & vbNewLine
         sHTML &= "</TR>"
-        ' sKeyName and sKeyType keep only the last keyed column's values, while sColumnsIndex
-        ' appends every keyed column's ColumnsIndex with nothing between them.
+        ' Each keyed column gets its own row in sKeyRows, written in the keys table below.
         For Each oField In oTable.FieldsColumn
             If oField.KeyDefined Then
                 sKeyType = oField.KeyObject.KeyType
                 sKeyName = oField.KeyObject.IndexName
-                sColumnsIndex &= oField.KeyObject.ColumnsIndex
+                sColumnsIndex = oField.KeyObject.ColumnsIndex
+                sKeyRows &= "<TR>" & vbNewLine
+                sKeyRows &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & sKeyName & "</FONT></TD>" & vbNewLine
+                sKeyRows &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & sKeyType & "</FONT></TD>" & vbNewLine
+                sKeyRows &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & sColumnsIndex & "</FONT></TD>" & vbNewLine
+                sKeyRows &= "</TR>" & vbNewLine
             End If
             sHTML &= "<TR>" & vbNewLine
             sHTML &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & oField.FieldName & "</FONT></TD>" & vbNewLine
-            sHTML &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & oField.FieldName & "</FONT></TD>" & vbNewLine
+            sHTML &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & oField.FieldType & "</FONT></TD>" & vbNewLine
             sHTML &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & oField.FieldType & oField.FieldLength & "</FONT></TD>" & vbNewLine
             sHTML &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & IIf(oField.Nullable, "NULL", "NOT NULL") & "</FONT></TD>" & vbNewLine
             sHTML &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & gcHTML_SPACE & "</FONT></TD>" & vbNewLine
@@ -228,16 +233,9 @@ Partial Public Class frmLoadSQLProject
         sHTML &= "<TD VALIGN=TOP  WIDTH=120 bgcolor=lemonchiffon><B><FONT Class='RowTiTles'>Key Type</FONT></B></TD>" & vbNewLine
         sHTML &= "<TD VALIGN=TOP  WIDTH=500 bgcolor=lemonchiffon><B><FONT Class='RowTiTles'>Keys</FONT></B></TD>" & vbNewLine
         sHTML &= "</TR>" & vbNewLine
-        ' sKeyName and sColumnsIndex start as Nothing, which VB compares equal to "", so this row
-        ' only appears once at least one column had KeyDefined set.
-        If sKeyName <> "" Or sColumnsIndex <> "" Then
-            sHTML &= "<TR>" & vbNewLine
-            sHTML &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & sKeyName & "</FONT></TD>" & vbNewLine
-            sHTML &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & sKeyType & "</FONT></TD>" & vbNewLine
-            sHTML &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & sColumnsIndex & "</FONT></TD>" & vbNewLine
-            sHTML &= "</TR>" & vbNewLine
-        End If
-        ' Table constraints are listed after the column-derived row and only when
+        ' The rows of the keyed columns, if any, come first.
+        sHTML &= sKeyRows
+        ' Table constraints are listed after the column-derived rows and only when
         ' ConstraintDefined is set.
         If oTable.ConstraintDefined Then
             For Each oKey In oTable.Constraints

@@ -41,8 +41,8 @@ Partial Public Class frmLoadSQLProject
         '    'V0.8.0002
         sHTML += "<TR>" + gcCRLF
         sHTML += "<TD VALIGN=TOP WIDTH=14 bgcolor=lemonchiffon><B><FONT Class='RowTitles'>DDL Code</FONT></B></TD>" + gcCRLF
-        ' DDL is inserted exactly as stored, with no escaping, unlike the column expressions
-        ' below. Any markup it contains reaches the page unchanged.
+        ' DDL is already HTML, with the script text escaped by ProcessSQLToHTML, so it is
+        ' inserted as stored.
         sHTML += "<TD>" + oView.DDL + "</TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
         sHTML += "</TABLE>" + gcCRLF
@@ -220,7 +220,7 @@ Partial Public Class frmLoadSQLProject
         sHTML += "<TR>" + gcCRLF
         '    'VO.7.0013  change label and put the real name of the domain
         sHTML += "<TD VALIGN=TOP  WIDTH=22% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Domain</FONT></B></TD>" + gcCRLF
-        sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + oField.FieldName + "</FONT></TD>" + gcCRLF
+        sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + oField.FieldType + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
         sHTML += "<TR>" + gcCRLF
         sHTML += "<TD VALIGN=TOP  WIDTH=22% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Definition</FONT></B></TD>" + gcCRLF
