@@ -35,6 +35,8 @@ Public Class SQLDocumenterJobTests
         ' last statement, so nothing of it reaches the next file.
         Using oForm As New SQLDocumenter.frmLoadSQLProject, oAnswerer As New DialogAnswerer
             CallStep(oForm, "frmLoadProjectFiles_Load", Nothing, EventArgs.Empty)
+            ' Mono's file dialog would otherwise open on the last folder it remembers for this user.
+            oForm.fdOpenFile.InitialDirectory = DataFile("data")
             oAnswerer.sFileName = DataFile("data/no_final_go.sql")
             CallStep(oForm, "cmdGetFiles_Click", Nothing, EventArgs.Empty)
             Assert.Equal({"Cargo", "Leftover"}, CType(oForm.lstTables.DataSource, ArrayList).Cast(Of SQLDocumenter.ListItem).Select(Function(o) o.Description))

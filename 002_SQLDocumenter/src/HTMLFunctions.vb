@@ -216,21 +216,20 @@ Module HTMLFunctions
             ' reserved word stays plain.
             sReturnVariable = sWord.Replace("<", "&lt;").Replace(">", "&gt;") & gcHTML_SPACE
         Else
-            ' Code and comment text is escaped before any markup is added to it.
+            ' Code and comment text is escaped once, here, before any markup is added to it.
             sWord = sWord.Replace("<", "&lt;").Replace(">", "&gt;")
 
             '-- Ok, look if there is a comment start...
             If sWord.IndexOf(scCOMMENT_STARTLINE) > -1 Then
                 '-- Output what is before the comment...
                 sComment = sWord.Substring(0, CType(sWord.IndexOf(scCOMMENT_STARTLINE), Integer))
-                sComment = sComment.Replace("<", "&lt;").Replace(">", "&gt;")
                 sComment = CType(IIf(sComment = "", "", ReturnHTMLKeyword(sComment)), String)
 
                 '-- And now the comment...
                 sWord = sWord.Substring(CType(sWord.IndexOf(scCOMMENT_STARTLINE), Integer))
                 ' The Comments font is left open, and ProcessSQLToHTML closes it at the next line
                 ' feed.
-                sWord = "<font class='Comments'>" & sWord.Replace("<", "&lt;").Replace(">", "&gt;")
+                sWord = "<font class='Comments'>" & sWord
                 bStartCommentInLine = True
             End If
 
@@ -238,14 +237,13 @@ Module HTMLFunctions
             If sWord.IndexOf(scCOMMENT_START) > -1 Then
                 '-- Output what is before the comment...
                 sComment = sWord.Substring(0, CType(sWord.IndexOf(scCOMMENT_START), Integer))
-                sComment = sComment.Replace("<", "&lt;").Replace(">", "&gt;")
                 sComment = CType(IIf(sComment = "", "", ReturnHTMLKeyword(sComment)), String)
 
                 '-- And now the comment...
                 sWord = sWord.Substring(CType(sWord.IndexOf(scCOMMENT_START), Integer))
                 ' This font stays open until a word containing scCOMMENT_FINISH is processed,
                 ' possibly many calls later.
-                sWord = ("<font class='Comments'>" & sWord.Replace("<", "&lt;").Replace(">", "&gt;")) & gcHTML_SPACE
+                sWord = ("<font class='Comments'>" & sWord) & gcHTML_SPACE
                 bStartComment = True
             End If
 
@@ -260,7 +258,6 @@ Module HTMLFunctions
                 Else
                     ' Whatever follows the marker in the same word is emitted outside the comment.
                     sWord = sWord.Substring(CType((sWord.IndexOf(scCOMMENT_FINISH) + scCOMMENT_FINISH.length), Integer)) & gcHTML_SPACE
-                    sWord = sWord.Replace("<", "&lt;").Replace(">", "&gt;")
                 End If
                 bStartComment = False
             End If
