@@ -328,78 +328,78 @@ Partial Public Class frmLoadSQLProject
     End Sub
 
     Private Sub ParseSQLLine(ByVal sLine As String)
-        Dim sWord, sTmp As String
-        Dim sSentence As String = ""
-        Dim i, iPos As Integer
-        Dim bInsideBrackets As Boolean = False
+        Dim sChar As String
+        Dim sWord As String = ""
+        Dim i, iParentesis As Integer
+        Dim bBetweenDelimiters As Boolean = False
 
         i = 0
-        iPos = 0
+        iParentesis = 0
 
         ' Substring(0, 1) throws on an empty line, so empty lines must exit here.
         If sLine = "" Then Exit Sub
 
         Do
-            sWord = sLine.Substring(i, 1)
-            sSentence += sWord
-            Select Case sWord
+            sChar = sLine.Substring(i, 1)
+            sWord += sChar
+            Select Case sChar
                 Case "("
-                    iPos += 1
+                    iParentesis += 1
                 Case ")"
-                    iPos -= 1
+                    iParentesis -= 1
                 Case "'", """", "["
                     ' A quote or opening bracket toggles the state, and "]" always ends it. Spaces
                     ' inside quotes, brackets or parentheses never split a word.
-                    bInsideBrackets = Not bInsideBrackets
+                    bBetweenDelimiters = Not bBetweenDelimiters
                 Case "]"
-                    bInsideBrackets = False
+                    bBetweenDelimiters = False
                 Case " "
-                    If Not bInsideBrackets And iPos = 0 Then
-                        ProcessBeforeFindReservedWords(sSentence, sLine)
+                    If Not bBetweenDelimiters And iParentesis = 0 Then
+                        ProcessBeforeFindReservedWords(sWord, sLine)
                     End If
             End Select
             i += 1
         Loop While i <> sLine.Length()
 
         ' Flushes whatever follows the last space, adding a line break.
-        ProcessBeforeFindReservedWords(sSentence & vbCrLf, sLine)
+        ProcessBeforeFindReservedWords(sWord & vbCrLf, sLine)
         sLine = ""
     End Sub
 
 
     ''' <summary>
-    ''' Static state persists across calls and lines: text gathers in sSentence until GO, and f
-    ''' keeps the type of the last sentence seen. Clearing ByRef sWord also empties the caller's
-    ''' buffer, so each call receives only the next word.
+    ''' Static state persists across calls and lines: text gathers in sSentence until GO, and
+    ''' ePreviousModeStatus keeps the type of the last sentence seen. Clearing ByRef sWord also
+    ''' empties the caller's buffer, so each call receives only the next word.
     ''' </summary>
     Private Sub ProcessBeforeFindReservedWords(ByRef sWord As String, ByVal sLine As String)
-        Static f As genumSentenceType
-        Static s As genumSentenceType
+        Static ePreviousModeStatus As genumSentenceType
+        Static eVerificateModeStatus As genumSentenceType
         Static sSentence As String = ""
 
         ' A WORD_INCOMPLETE sentence is trimmed and rejoined with one space, so a statement split
         ' across lines keeps its words apart.
-        If f = genumSentenceType.WORD_INCOMPLETE Then
+        If ePreviousModeStatus = genumSentenceType.WORD_INCOMPLETE Then
             sSentence = sSentence.Trim & " " & sWord
         Else
             sSentence += sWord
         End If
 
-        s = FindReservedWords(sSentence)
+        eVerificateModeStatus = FindReservedWords(sSentence)
 
-        ' NO_WORD discards the gathered text. GO never overwrites f, so f still holds the type
-        ' found before GO.
-        If s = genumSentenceType.NO_WORD Then
+        ' NO_WORD discards the gathered text. GO never overwrites ePreviousModeStatus, so it still
+        ' holds the type found before GO.
+        If eVerificateModeStatus = genumSentenceType.NO_WORD Then
             sSentence = ""
-        ElseIf s <> genumSentenceType.GO Then
-            f = s
+        ElseIf eVerificateModeStatus <> genumSentenceType.GO Then
+            ePreviousModeStatus = eVerificateModeStatus
         End If
 
 
-        ' At GO the gathered sentence is analysed with type f, except GRANT sentences, which are
-        ' dropped. The buffer is cleared either way.
-        If s = genumSentenceType.GO Then
-            If f <> genumSentenceType.GRANT Then
+        ' At GO the gathered sentence is analysed with type ePreviousModeStatus, except GRANT
+        ' sentences, which are dropped. The buffer is cleared either way.
+        If eVerificateModeStatus = genumSentenceType.GO Then
+            If ePreviousModeStatus <> genumSentenceType.GRANT Then
                 Cursor.Current = Cursors.WaitCursor
                 lblStatus.Refresh()
                 Me.Refresh()
@@ -407,12 +407,12 @@ Partial Public Class frmLoadSQLProject
                 Try
                     ' A failing sentence is shown and skipped, and parsing goes on with the next
                     ' one.
-                    AnalizaSQLLine(sSentence, f)
+                    AnalizaSQLLine(sSentence, ePreviousModeStatus)
                 Catch e As Exception
                     Cursor.Current = Cursors.Default
                     MessageBox.Show("There is a problem with this sentence, please verify the sintax:" & vbCrLf & vbCrLf & sSentence)
                 End Try
-                f = genumSentenceType.NO_WORD
+                ePreviousModeStatus = genumSentenceType.NO_WORD
             End If
             sSentence = ""
         End If
