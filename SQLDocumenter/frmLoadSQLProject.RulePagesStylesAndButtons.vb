@@ -196,7 +196,7 @@ Partial Public Class frmLoadSQLProject
 
     End Sub
 
-    Private Sub frmLoadProjectFiles_Load(ByVal sender As Object, _
+    Private Sub frmLoadSQLProject_Load(ByVal sender As Object, _
                     ByVal e As System.EventArgs) Handles MyBase.Load
         Dim oSettings As Settings
         Dim sSettingsFile As String

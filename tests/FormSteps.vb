@@ -41,7 +41,7 @@ Module FormSteps
     Public Function LoadScript(ByVal sScript As String) As SQLDocumenter.frmLoadSQLProject
         Dim oForm As New SQLDocumenter.frmLoadSQLProject
         InstallSettings("SQLDocumenter")
-        CallStep(oForm, "frmLoadProjectFiles_Load", Nothing, EventArgs.Empty)
+        CallStep(oForm, "frmLoadSQLProject_Load", Nothing, EventArgs.Empty)
         SetField(oForm, "ocListTables", New ArrayList)
         For Each sLine As String In File.ReadAllLines(DataFile(sScript))
             CallStep(oForm, "ParseSQLLine", sLine)

@@ -7,7 +7,7 @@ Public Class SQLDocumenterJobTests
     Public Sub StartLoadsTheReservedWordsFromTheSettingsFile()
         Using oForm As New SQLDocumenter.frmLoadSQLProject
             InstallSettings("SQLDocumenter")
-            CallStep(oForm, "frmLoadProjectFiles_Load", Nothing, EventArgs.Empty)
+            CallStep(oForm, "frmLoadSQLProject_Load", Nothing, EventArgs.Empty)
 
             Dim ocWords As SQLDocumenter.ItemDictionary = SQLDocumenter.GlobalVariablesFunctions.ocReservedWords
             Assert.Equal("<font class='ReservedWords'>SELECT</font>", ocWords("SELECT").Description)
@@ -34,7 +34,7 @@ Public Class SQLDocumenterJobTests
         ' Get Files itself, twice: a name ending in "go" is no GO, and the end of a file ends its
         ' last statement, so nothing of it reaches the next file.
         Using oForm As New SQLDocumenter.frmLoadSQLProject, oAnswerer As New DialogAnswerer
-            CallStep(oForm, "frmLoadProjectFiles_Load", Nothing, EventArgs.Empty)
+            CallStep(oForm, "frmLoadSQLProject_Load", Nothing, EventArgs.Empty)
             ' Mono's file dialog would otherwise open on the last folder it remembers for this user.
             oForm.fdOpenFile.InitialDirectory = DataFile("data")
             oAnswerer.sFileName = DataFile("data/no_final_go.sql")
