@@ -119,24 +119,21 @@ Module GlobalVariablesFunctions
     ''' </summary>
     Public Function FindOwnerTable(ByVal sOwnerTable As String) As NameOwnerParts
 
-        Dim sWork As String
-        sWork = sOwnerTable.Trim()
-        Dim osStringParts() As String = sWork.Split(CType( _
-            ".", Char))
-        Dim osTables(2) As NameOwnerParts
+        Dim osStringParts() As String = sOwnerTable.Trim().Split("."c)
+        Dim oNameOwner As NameOwnerParts
         Select Case osStringParts.Length
             Case 3
-                osTables(0).sOwner = osStringParts(1).Trim().Replace("[", "").Replace("]", "")
-                osTables(0).sTable = osStringParts(2).Trim().Replace("[", "").Replace("]", "")
+                oNameOwner.sOwner = osStringParts(1).Trim().Replace("[", "").Replace("]", "")
+                oNameOwner.sTable = osStringParts(2).Trim().Replace("[", "").Replace("]", "")
             Case 2
-                osTables(0).sOwner = osStringParts(0).Trim().Replace("[", "").Replace("]", "")
-                osTables(0).sTable = osStringParts(1).Trim().Replace("[", "").Replace("]", "")
+                oNameOwner.sOwner = osStringParts(0).Trim().Replace("[", "").Replace("]", "")
+                oNameOwner.sTable = osStringParts(1).Trim().Replace("[", "").Replace("]", "")
             Case 1
-                osTables(0).sTable = osStringParts(0).Trim().Replace("[", "").Replace("]", "")
+                oNameOwner.sTable = osStringParts(0).Trim().Replace("[", "").Replace("]", "")
 
         End Select
         'Return owner and table
-        Return osTables(0)
+        Return oNameOwner
     End Function 'FindOwnerTable
     ''' <summary>
     ''' Whole elements are compared exactly and case-sensitively. An empty array gives False.
@@ -159,8 +156,7 @@ Module GlobalVariablesFunctions
     Public Function GetPathWithoutFile(ByVal sFile As String) As String
         Dim cii As Integer
         Dim sPath As String
-        Dim sStringParts() As String = sFile.Split(CType( _
-                "\", Char))
+        Dim sStringParts() As String = sFile.Split("\"c)
         For cii = 0 To sStringParts.Length - 2
             sPath = sPath + sStringParts(cii) & "\"
         Next cii
@@ -171,11 +167,9 @@ Module GlobalVariablesFunctions
     ''' while "Orders" or "a.b.sql" throws.
     ''' </summary>
     Public Function GetNameAndExtension(ByVal sFileName As String) As FileNameParts
-        Dim sStringParts() As String = sFileName.Split( _
-            CType("\", Char))
+        Dim sStringParts() As String = sFileName.Split("\"c)
         sFileName = sStringParts(sStringParts.Length - 1)
-        Dim sNameExt() As String = sFileName.Split(CType( _
-            ".", Char))
+        Dim sNameExt() As String = sFileName.Split("."c)
         If sNameExt.Length = 2 Then
             Dim fnpFileNameParts As FileNameParts
             fnpFileNameParts.sName = sNameExt(0).ToString()
@@ -200,11 +194,10 @@ Module GlobalVariablesFunctions
         ByVal sEndDelimiter As String, Optional ByVal nStart As Integer = -1) As String
         ' Set while inside [..] or "..". Each of [, ] and the double quote flips it, and no
         ' delimiter test runs on those characters, so delimiters inside quoted names are skipped.
-        Dim bDentroHijodeput As Boolean = False
+        Dim bBetweenDelimiters As Boolean = False
         Dim nEndParentesisScript As Integer
         Dim sSeparatorString As String = ""
         Dim sDeleteCommentString As String = ""
-        Dim sTheScript As String = ""
         Dim sReturnString As String = ""
         ' The input is trimmed and written back first, so an nStart given by the caller counts
         ' positions in the trimmed text.
@@ -214,16 +207,16 @@ Module GlobalVariablesFunctions
             sSeparatorString = sEvaluateString.Substring(ciii, 1)
             Select Case sSeparatorString
                 Case "[", Chr(34)
-                    bDentroHijodeput = Not bDentroHijodeput
+                    bBetweenDelimiters = Not bBetweenDelimiters
                 Case "]"
-                    bDentroHijodeput = Not bDentroHijodeput
+                    bBetweenDelimiters = Not bBetweenDelimiters
                 Case Else
                     ' The test runs before the current character is appended, so with a
                     ' one-character end delimiter it accepts only when that delimiter was the last
                     ' character read. No nesting is counted and the first such delimiter closes
                     ' the match. For example, "(a, b) rest" with "(" and ")" returns "a, b" and
                     ' leaves " rest".
-                    If Not bDentroHijodeput Then
+                    If Not bBetweenDelimiters Then
                         'Search for the parameter if nStart is -1
                         If nStart = -1 Then
                             ' If find the begin parameter
@@ -311,7 +304,7 @@ Module GlobalVariablesFunctions
         End While
         'Removes CR
         'RemoveDuplicateCharacters and CRLF
-        Return GetStringWithoutRepetitionsAndCRLF(sStringToClean, CType(" ", String))
+        Return GetStringWithoutRepetitionsAndCRLF(sStringToClean, " ")
     End Function 'CleanSQLCommentsAndDuplicateBlank
     ''' <summary>
     ''' Returns the text after "CREATE TABLE" up to, but not including, the parenthesis that closes
@@ -428,9 +421,9 @@ Module GlobalVariablesFunctions
                     If sSeparatorString <> sPreviusSeparatorString Then
                         sProcesedSringResult += sSeparatorString
                     End If
-                ElseIf sSeparatorString = CStr(Chr(10)) Then
+                ElseIf sSeparatorString = vbLf Then
                     sProcesedSringResult += " "
-                ElseIf sSeparatorString <> CStr(Chr(13)) And sSeparatorString <> CStr(Chr(9)) Then
+                ElseIf sSeparatorString <> vbCr And sSeparatorString <> vbTab Then
                     sProcesedSringResult += sSeparatorString
                 End If
                 sPreviusSeparatorString = sSeparatorString
@@ -444,10 +437,9 @@ Module GlobalVariablesFunctions
     ''' found, the whole trimmed text is returned and, with bDeleteString, the input becomes empty.
     ''' </summary>
     Public Function GetSQLStringBeforeSeparator(ByRef sStringToProcess As String, ByVal sSeparator As String, Optional ByVal bDeleteString As Boolean = False) As String
-        Dim bDentroHijodeput As Boolean = False
+        Dim bBetweenDelimiters As Boolean = False
         Dim sSeparatorString As String = ""
         Dim sActualString As String = ""
-        Dim sTheScript As String = ""
         Dim sReturnString As String = ""
         ' The trimmed text reaches the caller even when bDeleteString is False.
         sStringToProcess = sStringToProcess.Trim
@@ -456,11 +448,11 @@ Module GlobalVariablesFunctions
             sSeparatorString = sStringToProcess.Substring(ciii, 1)
             Select Case sSeparatorString
                 Case "[", Chr(34)
-                    bDentroHijodeput = Not bDentroHijodeput
+                    bBetweenDelimiters = Not bBetweenDelimiters
                 Case "]"
-                    bDentroHijodeput = Not bDentroHijodeput
+                    bBetweenDelimiters = Not bBetweenDelimiters
                 Case Else
-                    If Not bDentroHijodeput Then
+                    If Not bBetweenDelimiters Then
                         ' This runs before the current character is appended, so for a
                         ' one-character separator it holds when the character just read was the
                         ' separator. A separator as the final character is never seen.
