@@ -189,7 +189,7 @@ Module HTMLFunctions
     '=-      - Change the color of the Delimiters, Literal, SQL Reserved words and data types
     '=- Parameters:
     '=-      Entry: bStartFieldDelimiter = Start value of field delimiters
-    '=-             bSTartLiteral = Start value of Literals
+    '=-             bStartLiteral = Start value of Literals
     '=-             bStartComment = Start value of comments
     '=-             bStartCommentInLine = Start value of comments
     '=-             nCount = Actual processing position
@@ -197,7 +197,7 @@ Module HTMLFunctions
     '=-      Returns: sWord = Process can't be determined.
     '------------------------------------------------------------------------------
     Private Function ProcessWord(ByRef bStartFieldDelimiter As Boolean, _
-                ByRef bSTartLiteral As String, _
+                ByRef bStartLiteral As Boolean, _
                 ByRef bStartCommentInLine As Boolean, _
                 ByRef bStartComment As Boolean, _
                 ByRef nCount As Integer, _
@@ -207,9 +207,7 @@ Module HTMLFunctions
         Dim sReturnVariable As String = ""
         Dim sComment As String = ""
 
-        ' bSTartLiteral is declared As String, so the caller's Boolean arrives in its string form
-        ' and is converted back here.
-        If CType(bSTartLiteral, Boolean) Then
+        If bStartLiteral Then
             sReturnVariable = ("<font class='Literals'>" & sWord.Replace("<", "&lt;").Replace(">", "&gt;") & "</font>") & gcHTML_SPACE
         ElseIf bStartFieldDelimiter Then
             ' Text inside a delimited name gets no keyword lookup, so a name spelled like a
@@ -271,7 +269,7 @@ Module HTMLFunctions
             End If
         End If
 
-        Return CType(sReturnVariable, String)
+        Return sReturnVariable
     End Function
 
 #End Region
