@@ -217,8 +217,8 @@ Public Class Field
 		Dim sConstraintName As String
 
 		' Field Details
-		FieldName = sFieldValues(0).Trim().Replace("[", "").Replace("]", "")
-		FieldType = sFieldValues(1)
+		FieldName = sFieldValues(mcPOS_NAME).Trim().Replace("[", "").Replace("]", "")
+		FieldType = sFieldValues(mcPOS_TYPE)
 		' Index 2 is the term after the type. For "Name|varchar|(50)|NULL" it is "(50)", IndexOf
 		' gives 0, and FieldLength becomes "(50)", brackets included. A definition of only a name
 		' and a type has no length.

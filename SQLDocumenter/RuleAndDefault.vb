@@ -96,7 +96,7 @@ Public Class RuleAndDefault
 
 		sProcessString = CleanSQLCommentsAndDuplicateBlank(sProcessString)
 		asParts = sProcessString.Trim.Split(","c)
-		sName = asParts(0).Trim.Replace("[", "").Replace("]", "")
+		sName = asParts(mcsNAME_POS).Trim.Replace("[", "").Replace("]", "")
 		If sName.IndexOf("N'") > -1 Then
 			sName = GetStringBetweenDelimiters(sName, "N'", "'", -1)
 		End If
@@ -105,7 +105,7 @@ Public Class RuleAndDefault
 			sName = sName.Substring(sName.IndexOf(".") + 1).Trim
 		End If
 
-		sTableField = asParts(1).Trim.Replace("[", "").Replace("]", "")
+		sTableField = asParts(mcsTABLEFIELD_POS).Trim.Replace("[", "").Replace("]", "")
 		If sTableField.IndexOf("N'") > -1 Then
 			sTableField = GetStringBetweenDelimiters(sTableField, "N'", "'", -1)
 		End If
