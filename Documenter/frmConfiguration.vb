@@ -190,97 +190,97 @@ Public Class frmConfiguration
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Class"), FontStyle)
         ' This Font constructor measures size in points, so the saved whole number is read as a
         ' point size.
-        Me.txtClass.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Class").ToString, String), CType(oMySettings.GetSetting("FontSize", "Class"), Single), iFontStyle)
+        Me.txtClass.Font = New Font(oMySettings.GetSetting("FontFamily", "Class"), CType(oMySettings.GetSetting("FontSize", "Class"), Single), iFontStyle)
 
         'Load Structures
         Me.txtStructure.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "Structure"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Structure"), FontStyle)
-        Me.txtStructure.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Structure").ToString, String), CType(oMySettings.GetSetting("FontSize", "Structure"), Single), iFontStyle)
+        Me.txtStructure.Font = New Font(oMySettings.GetSetting("FontFamily", "Structure"), CType(oMySettings.GetSetting("FontSize", "Structure"), Single), iFontStyle)
 
         'Load Interfaces
         Me.txtInterface.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "Interface"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Interface"), FontStyle)
-        Me.txtInterface.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Interface").ToString, String), CType(oMySettings.GetSetting("FontSize", "Interface"), Single), iFontStyle)
+        Me.txtInterface.Font = New Font(oMySettings.GetSetting("FontFamily", "Interface"), CType(oMySettings.GetSetting("FontSize", "Interface"), Single), iFontStyle)
 
         'Load Enums
         Me.txtEnum.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "Enum"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Enum"), FontStyle)
-        Me.txtEnum.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Enum").ToString, String), CType(oMySettings.GetSetting("FontSize", "Enum"), Single), iFontStyle)
+        Me.txtEnum.Font = New Font(oMySettings.GetSetting("FontFamily", "Enum"), CType(oMySettings.GetSetting("FontSize", "Enum"), Single), iFontStyle)
 
         'Load Values
         Me.txtValue.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "Value"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Value"), FontStyle)
-        Me.txtValue.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Value").ToString, String), CType(oMySettings.GetSetting("FontSize", "Value"), Single), iFontStyle)
+        Me.txtValue.Font = New Font(oMySettings.GetSetting("FontFamily", "Value"), CType(oMySettings.GetSetting("FontSize", "Value"), Single), iFontStyle)
 
         'Load Unknown
         Me.txtUnknown.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "Unknown"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Unknown"), FontStyle)
-        Me.txtUnknown.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Unknown").ToString, String), CType(oMySettings.GetSetting("FontSize", "Unknown"), Single), iFontStyle)
+        Me.txtUnknown.Font = New Font(oMySettings.GetSetting("FontFamily", "Unknown"), CType(oMySettings.GetSetting("FontSize", "Unknown"), Single), iFontStyle)
 
         'Load Constructors
         Me.txtConstructor.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "Constructor"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Constructor"), FontStyle)
-        Me.txtConstructor.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Constructor").ToString, String), CType(oMySettings.GetSetting("FontSize", "Constructor"), Single), iFontStyle)
+        Me.txtConstructor.Font = New Font(oMySettings.GetSetting("FontFamily", "Constructor"), CType(oMySettings.GetSetting("FontSize", "Constructor"), Single), iFontStyle)
 
         'Load Literals
         Me.txtLiterals.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "Literals"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Literals"), FontStyle)
-        Me.txtLiterals.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Literals").ToString, String), CType(oMySettings.GetSetting("FontSize", "Literals"), Single), iFontStyle)
+        Me.txtLiterals.Font = New Font(oMySettings.GetSetting("FontFamily", "Literals"), CType(oMySettings.GetSetting("FontSize", "Literals"), Single), iFontStyle)
 
         'Load ReservedWords
         Me.txtReservedWords.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "ReservedWords"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "ReservedWords"), FontStyle)
-        Me.txtReservedWords.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "ReservedWords").ToString, String), CType(oMySettings.GetSetting("FontSize", "ReservedWords"), Single), iFontStyle)
+        Me.txtReservedWords.Font = New Font(oMySettings.GetSetting("FontFamily", "ReservedWords"), CType(oMySettings.GetSetting("FontSize", "ReservedWords"), Single), iFontStyle)
 
         'Load CustomMethod
         Me.txtCustomMethod.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "CustomMethod"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "CustomMethod"), FontStyle)
-        Me.txtCustomMethod.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "CustomMethod").ToString, String), CType(oMySettings.GetSetting("FontSize", "CustomMethod"), Single), iFontStyle)
+        Me.txtCustomMethod.Font = New Font(oMySettings.GetSetting("FontFamily", "CustomMethod"), CType(oMySettings.GetSetting("FontSize", "CustomMethod"), Single), iFontStyle)
 
         'Load Event
         Me.txtEvent.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "Event"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Event"), FontStyle)
-        Me.txtEvent.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Event").ToString, String), CType(oMySettings.GetSetting("FontSize", "Event"), Single), iFontStyle)
+        Me.txtEvent.Font = New Font(oMySettings.GetSetting("FontFamily", "Event"), CType(oMySettings.GetSetting("FontSize", "Event"), Single), iFontStyle)
 
         'Load Method 
         Me.txtMethod.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "Method"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Method"), FontStyle)
-        Me.txtMethod.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Method").ToString, String), CType(oMySettings.GetSetting("FontSize", "Method"), Single), iFontStyle)
+        Me.txtMethod.Font = New Font(oMySettings.GetSetting("FontFamily", "Method"), CType(oMySettings.GetSetting("FontSize", "Method"), Single), iFontStyle)
 
         'Load Property
         Me.txtProperty.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "Property"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Property"), FontStyle)
-        Me.txtProperty.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Property").ToString, String), CType(oMySettings.GetSetting("FontSize", "Property"), Single), iFontStyle)
+        Me.txtProperty.Font = New Font(oMySettings.GetSetting("FontFamily", "Property"), CType(oMySettings.GetSetting("FontSize", "Property"), Single), iFontStyle)
 
         'Load TypeInfo
         Me.txtTypeInfo.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "TypeInfo"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "TypeInfo"), FontStyle)
-        Me.txtTypeInfo.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "TypeInfo").ToString, String), CType(oMySettings.GetSetting("FontSize", "TypeInfo"), Single), iFontStyle)
+        Me.txtTypeInfo.Font = New Font(oMySettings.GetSetting("FontFamily", "TypeInfo"), CType(oMySettings.GetSetting("FontSize", "TypeInfo"), Single), iFontStyle)
 
         'Load NestedType
         Me.txtNestedType.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "NestedType"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "NestedType"), FontStyle)
-        Me.txtNestedType.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "NestedType").ToString, String), CType(oMySettings.GetSetting("FontSize", "NestedType"), Single), iFontStyle)
+        Me.txtNestedType.Font = New Font(oMySettings.GetSetting("FontFamily", "NestedType"), CType(oMySettings.GetSetting("FontSize", "NestedType"), Single), iFontStyle)
 
         'Load Comments
         Me.txtComments.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "Comments"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Comments"), FontStyle)
-        Me.txtComments.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Comments").ToString, String), CType(oMySettings.GetSetting("FontSize", "Comments"), Single), iFontStyle)
+        Me.txtComments.Font = New Font(oMySettings.GetSetting("FontFamily", "Comments"), CType(oMySettings.GetSetting("FontSize", "Comments"), Single), iFontStyle)
 
         'Load Delimiter
         Me.txtDelimiter.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "Delimiter"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Delimiter"), FontStyle)
-        Me.txtDelimiter.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Delimiter").ToString, String), CType(oMySettings.GetSetting("FontSize", "Delimiter"), Single), iFontStyle)
+        Me.txtDelimiter.Font = New Font(oMySettings.GetSetting("FontFamily", "Delimiter"), CType(oMySettings.GetSetting("FontSize", "Delimiter"), Single), iFontStyle)
 
         'Load Project
         Me.txtProject.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "Project"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "Project"), FontStyle)
-        Me.txtProject.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "Project").ToString, String), CType(oMySettings.GetSetting("FontSize", "Project"), Single), iFontStyle)
+        Me.txtProject.Font = New Font(oMySettings.GetSetting("FontFamily", "Project"), CType(oMySettings.GetSetting("FontSize", "Project"), Single), iFontStyle)
 
         'Load TOC
         Me.txtTOC.ForeColor = Color.FromArgb(CType(oMySettings.GetSetting("Color", "TOC"), Integer))
         iFontStyle = CType(oMySettings.GetSetting("FontStyle", "TOC"), FontStyle)
-        Me.txtTOC.Font = New Font(CType(oMySettings.GetSetting("FontFamily", "TOC").ToString, String), CType(oMySettings.GetSetting("FontSize", "TOC"), Single), iFontStyle)
+        Me.txtTOC.Font = New Font(oMySettings.GetSetting("FontFamily", "TOC"), CType(oMySettings.GetSetting("FontSize", "TOC"), Single), iFontStyle)
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
     End Sub
@@ -290,10 +290,8 @@ Public Class frmConfiguration
         ' Without that, the dialog would open on the font picked for whichever kind was edited
         ' last.
         Me.dlgFont.Font = Me.txtClass.Font
-        ' ShowDialog returns a DialogResult, but it is compared here with MsgBoxResult.Ok. The OK
-        ' value of both enums is 1, so the test passes only when the user pressed OK. Cancel, or
-        ' closing the dialog, leaves the sample font as it was.
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        ' Cancel, or closing the dialog, leaves the sample font as it was.
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         ' The choice lives only in the sample box until the Close button writes it to settings.
         Me.txtClass.Font = Me.dlgFont.Font
     End Sub
@@ -302,7 +300,7 @@ Public Class frmConfiguration
         ' dlgColor is also shared by all colour buttons, so it is seeded from this box before it
         ' is shown.
         Me.dlgColor.Color = Me.txtClass.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         ' Colour changes only through the C buttons. dlgFont's colour is never read by the font
         ' handlers.
         Me.txtClass.ForeColor = Me.dlgColor.Color
@@ -310,217 +308,217 @@ Public Class frmConfiguration
 
     Private Sub cmdStructuresFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdStructuresFont.Click
         Me.dlgFont.Font = Me.txtStructure.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtStructure.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdInterfacesFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdInterfacesFont.Click
         Me.dlgFont.Font = Me.txtInterface.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtInterface.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdEnumsFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnumsFont.Click
         Me.dlgFont.Font = Me.txtEnum.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtEnum.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdValuesFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdValuesFont.Click
         Me.dlgFont.Font = Me.txtValue.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtValue.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdUnknownFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUnknownFont.Click
         Me.dlgFont.Font = Me.txtUnknown.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtUnknown.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdConstructorsFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdConstructorsFont.Click
         Me.dlgFont.Font = Me.txtConstructor.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtConstructor.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdLiteralsFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLiteralsFont.Click
         Me.dlgFont.Font = Me.txtLiterals.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtLiterals.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdReservedWordsFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReservedWordsFont.Click
         Me.dlgFont.Font = Me.txtReservedWords.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtReservedWords.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdCustomMethodsFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCustomMethodsFont.Click
         Me.dlgFont.Font = Me.txtCustomMethod.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtCustomMethod.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdEventsFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEventsFont.Click
         Me.dlgFont.Font = Me.txtEvent.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtEvent.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdMethodFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdMethodFont.Click
         Me.dlgFont.Font = Me.txtMethod.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtMethod.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdPropertyFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPropertyFont.Click
         Me.dlgFont.Font = Me.txtProperty.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtProperty.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdTypeInfoFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTypeInfoFont.Click
         Me.dlgFont.Font = Me.txtTypeInfo.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtTypeInfo.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdNestedTypeFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNestedTypeFont.Click
         Me.dlgFont.Font = Me.txtNestedType.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtNestedType.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdCommentsFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCommentsFont.Click
         Me.dlgFont.Font = Me.txtComments.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtComments.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdProjectFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdProjectFont.Click
         Me.dlgFont.Font = Me.txtProject.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtProject.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdTOCFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTOCFont.Click
         Me.dlgFont.Font = Me.txtTOC.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtTOC.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdStructuresColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdStructuresColor.Click
         Me.dlgColor.Color = Me.txtStructure.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtStructure.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdInterfacesColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdInterfacesColor.Click
         Me.dlgColor.Color = Me.txtInterface.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtInterface.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdEnumsColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEnumsColor.Click
         Me.dlgColor.Color = Me.txtEnum.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtEnum.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdValuesColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdValuesColor.Click
         Me.dlgColor.Color = Me.txtValue.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtValue.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdUnknownColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUnknownColor.Click
         Me.dlgColor.Color = Me.txtUnknown.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtUnknown.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdConstructorsColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdConstructorsColor.Click
         Me.dlgColor.Color = Me.txtConstructor.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtConstructor.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdLiteralsColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdLiteralsColor.Click
         Me.dlgColor.Color = Me.txtLiterals.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtLiterals.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdReservedWordsColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReservedWordsColor.Click
         Me.dlgColor.Color = Me.txtReservedWords.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtReservedWords.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdProjectColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdProjectColor.Click
         Me.dlgColor.Color = Me.txtProject.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtProject.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdCustomMethodsColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCustomMethodsColor.Click
         Me.dlgColor.Color = Me.txtCustomMethod.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtCustomMethod.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdEventsColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEventsColor.Click
         Me.dlgColor.Color = Me.txtEvent.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtEvent.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdMethodColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdMethodColor.Click
         Me.dlgColor.Color = Me.txtMethod.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtMethod.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdPropertyColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPropertyColor.Click
         Me.dlgColor.Color = Me.txtProperty.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtProperty.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdTypeInfoColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTypeInfoColor.Click
         Me.dlgColor.Color = Me.txtTypeInfo.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtTypeInfo.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdNestedTypeColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNestedTypeColor.Click
         Me.dlgColor.Color = Me.txtNestedType.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtNestedType.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdCommentsColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCommentsColor.Click
         Me.dlgColor.Color = Me.txtComments.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtComments.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdTOCColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTOCColor.Click
         Me.dlgColor.Color = Me.txtTOC.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtTOC.ForeColor = Me.dlgColor.Color
     End Sub
 
     Private Sub cmdDelimiterFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelimiterFont.Click
         Me.dlgFont.Font = Me.txtDelimiter.Font
-        If Me.dlgFont.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgFont.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtDelimiter.Font = Me.dlgFont.Font
     End Sub
 
     Private Sub cmdDelimiterColor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelimiterColor.Click
         Me.dlgColor.Color = Me.txtDelimiter.ForeColor
-        If Me.dlgColor.ShowDialog <> MsgBoxResult.Ok Then Exit Sub
+        If Me.dlgColor.ShowDialog <> DialogResult.OK Then Exit Sub
         Me.txtDelimiter.ForeColor = Me.dlgColor.Color
     End Sub
 
