@@ -1,6 +1,5 @@
 #Region "-------------- Imports --------------"
 Imports SQLDocumenter.GlobalVariablesFunctions
-Imports SQLDocumenter.DatabaseObjects
 #End Region
 
 Partial Public Class frmLoadSQLProject

@@ -3,9 +3,6 @@ Imports System.IO
 Partial Public Class frmLoadSQLProject
     Inherits System.Windows.Forms.Form
 
-    'Fields
-
-    'Methods
     Public Function FindReservedWords(ByRef sWord As String) As genumSentenceType
         ' These Static locals keep their values between calls on the same form, so the function
         ' works as a state machine over a stream of words. While bMoreThanOneWord is True, every
@@ -248,8 +245,6 @@ Partial Public Class frmLoadSQLProject
                 ' collection entry is updated. Otherwise both the table and the field must already
                 ' be known, or Item throws.
                 If oRuleAndDefault.Table <> "" Then
-                    oTable = New Table
-                    oField = New Field
                     oTable = ocTables.Item(oRuleAndDefault.Table)
                     oField = oTable.FieldsColumn.Item(oRuleAndDefault.Field)
                     oField.DefaultUsed = oRuleAndDefault.Name
@@ -281,8 +276,6 @@ Partial Public Class frmLoadSQLProject
                 ' Column bindings store the rule name and expression on the field. The table and
                 ' field must both exist.
                 If oRuleAndDefault.Table <> "" Then
-                    oTable = New Table
-                    oField = New Field
                     oTable = ocTables.Item(oRuleAndDefault.Table)
                     oField = oTable.FieldsColumn.Item(oRuleAndDefault.Field)
                     oField.RuleUsed = oRuleAndDefault.Name

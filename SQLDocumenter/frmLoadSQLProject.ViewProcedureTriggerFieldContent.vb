@@ -2,7 +2,6 @@ Imports System.Environment
 Imports System.ComponentModel
 Imports System.Data.OleDb
 Imports System.Data.SqlClient
-Imports SQLDocumenter.Configuration
 
 Partial Public Class frmLoadSQLProject
     Inherits System.Windows.Forms.Form
@@ -38,7 +37,6 @@ Partial Public Class frmLoadSQLProject
         sHTML += "<TD VALIGN = TOP>" + gcHTML_SPACE + "<FONT Class='RowValues'></FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
 
-        '    'V0.8.0002
         sHTML += "<TR>" + gcCRLF
         sHTML += "<TD VALIGN=TOP WIDTH=14 bgcolor=lemonchiffon><B><FONT Class='RowTitles'>DDL Code</FONT></B></TD>" + gcCRLF
         ' DDL is already HTML, with the script text escaped by ProcessSQLToHTML, so it is
@@ -111,12 +109,10 @@ Partial Public Class frmLoadSQLProject
         ' An empty owner or empty parameter list becomes gcHTML_SPACE instead of an empty cell.
         sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + IIf(oSP.Owner = "", gcHTML_SPACE, oSP.Owner) + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
-        '        'VO.7.0012  Add to every object information the owner.
         sHTML += "<TR>" + gcCRLF
         sHTML += "<TD VALIGN=TOP  WIDTH=14% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Parameters</FONT></B></TD>" + gcCRLF
         sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + IIf(oSP.Parameters = "", gcHTML_SPACE, oSP.Parameters) + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
-        '        'VO.7.0012  Add to every object information the Parameters
         sHTML += "<TR>" + gcCRLF
         sHTML += "<TD VALIGN=TOP  WIDTH=14% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Definition</FONT></B></TD>" + gcCRLF
         sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + gcHTML_SPACE + "</FONT></TD>" + gcCRLF
@@ -126,7 +122,6 @@ Partial Public Class frmLoadSQLProject
         sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + gcHTML_SPACE + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
 
-        'V0.8.0002
         sHTML += "<TR>" + gcCRLF
         sHTML += "<TD VALIGN=TOP WIDTH=14 bgcolor=lemonchiffon><B><FONT Class='RowTitles'>DDL Code</FONT></B></TD>" + gcCRLF
         sHTML += "<TD>" + oSP.DDL + "</TD>" + gcCRLF
@@ -186,7 +181,6 @@ Partial Public Class frmLoadSQLProject
     ''' </summary>
     Private Function GenerateHTMLContentFromField(ByRef otable As Table, ByRef oField As Field) As String
 
-        '    'V0.8.0011  get the table element to solve the trouble when exists tables with fields with the same name
         Dim sHTML As String = "<A NAME = '(" + otable.Name + "." + oField.FieldName + ")'></A>"
 
 
@@ -199,7 +193,6 @@ Partial Public Class frmLoadSQLProject
 
         '    'Field Information
         sHTML += "<TABLE WIDTH=100% CELLPADDING=2 BORDER=2>" + gcCRLF
-        '    'V0.8.0011  get the table element to solve the trouble when exists tables with fields with the same name
         sHTML += "<TR>" + gcCRLF
         sHTML += "<TD VALIGN=TOP  WIDTH=22% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Base Table</FONT></B></TD>" + gcCRLF
         sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + otable.Name + "</FONT></TD>" + gcCRLF
@@ -208,7 +201,6 @@ Partial Public Class frmLoadSQLProject
         sHTML += "<TR>" + gcCRLF
         sHTML += "<TD VALIGN=TOP  WIDTH=22% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Datatype</FONT></B></TD>" + gcCRLF
 
-        '        'V0.8.0007
         sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + oField.FieldType + oField.FieldLength + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
 
@@ -218,7 +210,6 @@ Partial Public Class frmLoadSQLProject
         sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + IIf(oField.Nullable = True, "YES", "NO") + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
         sHTML += "<TR>" + gcCRLF
-        '    'VO.7.0013  change label and put the real name of the domain
         sHTML += "<TD VALIGN=TOP  WIDTH=22% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Domain</FONT></B></TD>" + gcCRLF
         sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + oField.FieldType + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
@@ -249,22 +240,18 @@ Partial Public Class frmLoadSQLProject
         sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + IIf(oField.Check = "", gcHTML_SPACE, oField.Check) + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
         sHTML += "<TR>" + gcCRLF
-        '        'V0.8.0007
         sHTML += "<TD VALIGN=TOP  WIDTH=22% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Bound Rule</FONT></B></TD>" + gcCRLF
         sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + IIf(oField.RuleUsed = "", gcHTML_SPACE, oField.RuleUsed) + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
         sHTML += "<TR>" + gcCRLF
-        '        'V0.8.0007
         sHTML += "<TD VALIGN=TOP  WIDTH=22% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Rule Value</FONT></B></TD>" + gcCRLF
         sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + IIf(oField.RuleValue = "", gcHTML_SPACE, oField.RuleValue) + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
         sHTML += "<TR>" + gcCRLF
-        '        'V0.8.0007
         sHTML += "<TD VALIGN=TOP  WIDTH=22% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Bound Default</FONT></B></TD>" + gcCRLF
         sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + IIf(oField.DefaultUsed = "", gcHTML_SPACE, oField.DefaultUsed) + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
         sHTML += "<TR>" + gcCRLF
-        '        'V0.8.0007
         sHTML += "<TD VALIGN=TOP  WIDTH=22% bgcolor=lemonchiffon><B><FONT Class='RowTitles'>Default Value</FONT></B></TD>" + gcCRLF
         sHTML += "<TD VALIGN = TOP><FONT Class='RowValues'>" + IIf(oField.DefaultValue = "", gcHTML_SPACE, oField.DefaultValue) + "</FONT></TD>" + gcCRLF
         sHTML += "</TR>" + gcCRLF
