@@ -158,13 +158,12 @@ Module GlobalVariablesFunctions
     ''' The BIN folder with the DLL's of the current session
     ''' </summary>
     Public Function GetFrameworkPath() As String
-        Dim iInt As Int32
         Dim oAssembly As Reflection.Assembly
         Dim sPath As String
 
         ' Int32 is defined in the core library, so that assembly's location lies in the framework
         ' folder.
-        oAssembly = Reflection.Assembly.GetAssembly(iInt.GetType)
+        oAssembly = Reflection.Assembly.GetAssembly(GetType(Int32))
         sPath = GetPathWithoutFile(oAssembly.Location)
 
         Console.WriteLine("Location=" & sPath)

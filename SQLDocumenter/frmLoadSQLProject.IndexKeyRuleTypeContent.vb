@@ -14,7 +14,7 @@ Private Function GenerateHTMLContentFromIndex(ByVal sTabla As String, ByRef oCon
         ' Html starts as Nothing, and the & operator treats Nothing as an empty string, so the
         ' first append needs no initial value.
         Dim Html As String
-        Dim vr As String
+        Dim sColumn As String
         Dim Column As Object
 
         ' The anchor name wraps table and index name in parentheses, e.g. '(Orders.IX_Date)', and
@@ -92,9 +92,9 @@ Private Function GenerateHTMLContentFromIndex(ByVal sTabla As String, ByRef oCon
         ' Each entry in Fields is converted to String with CType. An entry that cannot be
         ' converted throws, and no HTML is returned for the index.
         For Each Column In oConstraint.KeyObject.Fields
-            vr = CType(Column, String)
+            sColumn = CType(Column, String)
             Html = Html & "<TR>" & vbCrLf
-            Html = Html & "<TD VALIGN=TOP ><FONT Class='RowValues'>" & vr & "</FONT></TD>" & vbCrLf
+            Html = Html & "<TD VALIGN=TOP ><FONT Class='RowValues'>" & sColumn & "</FONT></TD>" & vbCrLf
             Html = Html & "</TR>" & vbCrLf
         Next Column
         Html = Html & "</TABLE>" & vbCrLf
