@@ -72,14 +72,11 @@ Public Class RuleAndDefault
 	''' brackets. gcAS must occur in the text. The caller's string is replaced by its cleaned form.
 	''' </summary>
 	Public Sub FillFromCreateString(ByRef sProcessString As String)
-		Dim localsProcessString As String
-
 		sProcessString = CleanSQLCommentsAndDuplicateBlank(sProcessString)
-		localsProcessString = sProcessString.ToUpper
 
 		Dim iPoss As Integer
 
-		iPoss = localsProcessString.IndexOf(gcAS)
+		iPoss = sProcessString.ToUpper.IndexOf(gcAS)
 		sName = FindOwnerTable(sProcessString.Substring(0, iPoss)).sTable
 		sExpresion = sProcessString.Substring(iPoss + gcAS.length).Trim.Replace("[", "").Replace("]", "")
 	End Sub

@@ -138,7 +138,6 @@ Partial Public Class frmLoadSQLProject
     Private Function GenerateHTMLContentFromTable(ByRef oTable As Table)
 
         ' With no As clause the function returns Object, here always the String in sHTML.
-        Dim bIsKey As Boolean = True
         Dim oKey As Constraint
         Dim sColumnsIndex As String
         Dim oField As Field
@@ -238,9 +237,8 @@ Partial Public Class frmLoadSQLProject
         ' ConstraintDefined is set.
         If oTable.ConstraintDefined Then
             For Each oKey In oTable.Constraints
-                ' bIsKey is never changed from True, so only constraints with KeyDefined set are
-                ' listed here.
-                If oKey.KeyDefined = bIsKey Then
+                ' Only constraints with KeyDefined set are listed here.
+                If oKey.KeyDefined Then
                     sHTML &= "<TR>" & vbNewLine
                     sHTML &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & oKey.KeyObject.IndexName & "</FONT></TD>" & vbNewLine
                     sHTML &= "<TD VALIGN=TOP ><FONT Class='RowValues'>" & oKey.KeyObject.IndexType & "</FONT></TD>" & vbNewLine
