@@ -1,6 +1,6 @@
 ''' <summary>
-''' Reaches the Private steps and fields of the forms by reflection, as the issues allow where a
-''' form keeps its steps Private, and puts a shipped settings file where Settings reads it.
+''' Reaches the Private steps and fields of the forms by reflection, and puts a shipped settings
+''' file where Settings reads it.
 ''' </summary>
 Module FormSteps
 

@@ -1,4 +1,4 @@
-Public Class BuildGapTests
+Public Class CheckAndTypePageTests
 
     <Fact>
     Public Sub AlterTableCheckIsStoredAndReachesItsField()
