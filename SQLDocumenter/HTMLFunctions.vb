@@ -60,28 +60,13 @@ Module HTMLFunctions
                         sBuffer = ""
                     End If
 
-                Case "[", "]"
-                    ' Either bracket flips the same flag as a double quote, so the flag only
-                    ' tracks alternation, not which delimiter opened the name.
+                Case "[", "]", """"
+                    ' Either bracket flips the same flag as a double quote, the quoted identifier
+                    ' delimiter, so the flag only tracks alternation, not which delimiter opened
+                    ' the name. The text buffered since the last space, such as the "=" of "a=[b]",
+                    ' is written first, escaped, and then the delimiter.
                     bStartFieldDelimiter = Not bStartFieldDelimiter
-                    If bStartFieldDelimiter Then
-                        ' Text buffered right before the opening delimiter, such as the "=" of
-                        ' "a=[b]", is written first.
-                        sReturnString &= sBuffer.Replace("<", "&lt;").Replace(">", "&gt;") & "<font class='Delimiters'>" & sCharacter & "</font>"
-                    Else
-                        ' On close, the text buffered since the last space is written, escaped,
-                        ' before the delimiter.
-                        sReturnString &= sBuffer.Replace("<", "&lt;").Replace(">", "&gt;") & "<font class='Delimiters'>" & sCharacter & "</font>"
-                    End If
-                    sBuffer = ""
-
-                Case """"
-                    bStartFieldDelimiter = Not bStartFieldDelimiter 'This is quoted identifier delimiter
-                    If bStartFieldDelimiter Then
-                        sReturnString &= sBuffer.Replace("<", "&lt;").Replace(">", "&gt;") & "<font class='Delimiters'>" & sCharacter & "</font>"
-                    Else
-                        sReturnString &= sBuffer.Replace("<", "&lt;").Replace(">", "&gt;") & "<font class='Delimiters'>" & sCharacter & "</font>"
-                    End If
+                    sReturnString &= sBuffer.Replace("<", "&lt;").Replace(">", "&gt;") & "<font class='Delimiters'>" & sCharacter & "</font>"
                     sBuffer = ""
 
                 Case "(", ")", ",", "."
